@@ -1,0 +1,30 @@
+Option Explicit On
+Option Strict On
+
+Imports System.Management
+
+Public Class WMIQuery
+
+
+    Public Function LokaleWMIAbfrage(ByVal QueryString As String, ByVal GesuchteInformation As String) As String
+        Dim WMIAbfrage As String = QueryString
+        Dim Ergebnis As String = GesuchteInformation
+
+        Try
+
+            Dim WMIObjekt As New ManagementObjectSearcher(WMIAbfrage)
+            ' Only the first matching object is read; with no match or an error the function
+            ' returns Nothing.
+            For Each Objekt As ManagementObject In WMIObjekt.Get
+                LokaleWMIAbfrage = CStr(Objekt.Item(Ergebnis).ToString)
+                Exit For
+            Next Objekt
+        Catch ex As Exception
+            ' Errors are only shown to the user, never rethrown, so callers must handle a Nothing
+            ' result.
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, "Information")
+        End Try
+
+    End Function
+
+End Class

@@ -1,0 +1,108 @@
+Imports System.Management
+
+Public Class WMIQuery
+    Dim SpracheDiesesSystem As String = "DEU"
+    Dim Austausch_Modulübergreifend As New BGW_Austausch
+    Dim SpracheGUI As New Translation
+    ''' <summary>
+    ''' Returns the named property of the first result from root\cimv2 on Computer, as that
+    ''' machine's administrator account; text 000 when the query or the property read fails, Nothing
+    ''' when there are no results.
+    ''' </summary>
+    Public Function RemoteWMIAbfrage(ByVal QueryString As String, ByVal Computer As String, ByVal GesuchteInformation As String) As String
+        Dim Gefunden As String
+        Dim Query As String = QueryString
+        Dim Information As String = GesuchteInformation
+        Dim Reponsecomputer As String = Computer
+        Dim options As New ConnectionOptions()
+        options.Username = Reponsecomputer + "\administrator"
+        options.Password = Austausch_Modulübergreifend.PasswortFürRemoteWMI
+        Dim Scope As New ManagementScope("\\" + Reponsecomputer + "\root\cimv2", options)
+        Try
+            ' A failed connect only shows a message; the query below then fails and yields text
+            ' 000.
+            Scope.Connect()
+        Catch ex As Exception
+            MsgBox(ex.Message.ToString)
+        End Try
+        Try
+            Dim Searchstring As New ObjectQuery(Query)
+            Dim Searcher As New ManagementObjectSearcher(Scope, Searchstring)
+            Dim Results As ManagementObjectCollection = Searcher.Get
+            For Each Treffer As ManagementObject In Results
+                Try
+                    Gefunden = Treffer(Information).ToString
+                    Return Gefunden
+                Catch ex As Exception
+                    Gefunden = SpracheGUI.GetText(SpracheDiesesSystem, 000)
+                    Return Gefunden
+                End Try
+            Next
+        Catch ex As Exception
+            Gefunden = SpracheGUI.GetText(SpracheDiesesSystem, 000)
+            Return Gefunden
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Returns the named property of the first result only; errors and empty results give Nothing.
+    ''' </summary>
+    Public Function LokaleWMIAbfrage(ByVal QueryString As String, ByVal GesuchteInformation As String) As String
+        Dim Untersuchung As ManagementObject
+        Dim SearchString As String = QueryString
+        Dim Information As String = GesuchteInformation
+        Try
+            Dim Searcher As New ManagementObjectSearcher(SearchString)
+            For Each Untersuchung In Searcher.Get
+                Return Untersuchung(Information).ToString
+            Next
+        Catch ex As Exception
+
+        End Try
+    End Function
+    ''' <summary>
+    ''' Returns the text after "=" in the dependent path of the first match, e.g. "\"C:\"" with its
+    ''' quotes. The match is by substring, so "Disk #1" also matches "Disk #10".
+    ''' </summary>
+    Public Function PrüfungDisknummerWMI(ByVal DiskNummer As Byte) As String
+        Dim Query As String
+        Dim sSearchString As String = "select * from Win32_LogicalDisktoPartition"
+        Dim NurNummer As String()
+        Dim Nummer As Byte = DiskNummer
+
+        Try
+            Dim Untersuchung As New ManagementObjectSearcher(sSearchString)
+            For Each Ermittlung As ManagementObject In Untersuchung.Get
+                If InStr(Ermittlung("antecedent").ToString, "Disk #" & Nummer, CompareMethod.Text) > 0 Then
+                    Query = Ermittlung("dependent")
+                    NurNummer = Split(Query, "=")
+                    Return NurNummer(1)
+                End If
+            Next
+        Catch ex As Exception
+        End Try
+    End Function
+    Public Function GrößeLaufwerkWMI(ByVal Laufwerk As String) As String
+        Dim String1 As String
+        Dim String2 As String
+        Dim Laufw As String
+        Dim AktuellMB As String
+        ' Escapes backslashes and quotes, adds the colon and wraps in quotes: "c" gives name
+        ' ="C:". Passing "C:" would give "C::".
+        Laufw = Chr(34) + Replace(Replace(UCase(Laufwerk), "\", "\\"), Chr(34), "\" + Chr(34)) + Chr(58) + Chr(34)
+        String1 = "select size from Win32_LogicalDisk where name ="
+        String2 = String1 + Laufw
+        'select size,FreeSpace from Win32_LogicalDisk where name = "C:" 
+        Try
+            Dim Searcher As New System.Management.ManagementObjectSearcher(String2)
+            For Each Untersuchung As System.Management.ManagementObject In Searcher.Get()
+                ' Win32_LogicalDisk.Size is in bytes; the first match is returned, Nothing if
+                ' none.
+                AktuellMB = Untersuchung("size")
+                Return AktuellMB
+            Next
+        Catch ex As Exception
+
+        End Try
+    End Function
+End Class
