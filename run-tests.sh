@@ -8,7 +8,7 @@ NUGET="${NUGET_PACKAGES:-$HOME/.nuget/packages}"
 RUNNER="$NUGET/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 export MONO_IOMAP=all
 passed=0; failed=0; rc=0
-for asm in */test/bin/Debug/*.Tests.dll */test/bin/Debug/*.Tests.exe; do
+for asm in */*test*/bin/Debug/*.Tests.dll */*test*/bin/Debug/*.Tests.exe; do
   [ -f "$asm" ] || continue
   work=$(mktemp -d)
   mkdir -p "$work/registry" "$work/temp" "$work/eventlog"

@@ -52,4 +52,30 @@ Public Module TestKit
         End Using
     End Function
 
+    ''' <summary>
+    ''' Starts a WinForms timer that hands every open window to Aktion until Aktion returns True, so a
+    ''' test can answer a modal dialog or message box that the code under test opens.
+    ''' </summary>
+    Public Function Antworten(Aktion As Func(Of System.Windows.Forms.Form, Boolean)) As System.Windows.Forms.Timer
+        Dim Uhr As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler Uhr.Tick, Sub()
+                                 For Each Fenster As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
+                                     If Aktion(Fenster) Then Uhr.Stop() : Exit For
+                                 Next
+                             End Sub
+        Uhr.Start()
+        Return Uhr
+    End Function
+
+    ''' <summary>The value of a non-public field of an object of the WinForms library (e.g. a message box's text).</summary>
+    Public Function Feld(Objekt As Object, Name As String) As Object
+        Dim Typ As Type = Objekt.GetType()
+        Do While Typ IsNot Nothing
+            Dim Info = Typ.GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+            If Info IsNot Nothing Then Return Info.GetValue(Objekt)
+            Typ = Typ.BaseType
+        Loop
+        Return Nothing
+    End Function
+
 End Module
