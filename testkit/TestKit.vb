@@ -43,12 +43,12 @@ Public Module TestKit
         End If
         Using P As Process = Process.Start(Info)
             Dim Fehler = P.StandardError.ReadToEndAsync()
-            Dim Ausgabe As String = P.StandardOutput.ReadToEnd()
+            Dim Ausgabe = P.StandardOutput.ReadToEndAsync()
             If Not P.WaitForExit(Sekunden * 1000) Then
                 P.Kill()
-                Return Tuple.Create(-1, Ausgabe & Fehler.Result)
+                Return Tuple.Create(-1, Ausgabe.Result & Fehler.Result)
             End If
-            Return Tuple.Create(P.ExitCode, Ausgabe & Fehler.Result)
+            Return Tuple.Create(P.ExitCode, Ausgabe.Result & Fehler.Result)
         End Using
     End Function
 

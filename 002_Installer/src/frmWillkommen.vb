@@ -208,16 +208,20 @@ Public Class frmWillkommen
         Catch ex As Exception
 
         End Try
-        If Strings.Left(My.Computer.Info.OSVersion.ToString, 3) >= "6.1" Then
-            Dim objTbIndex As TaskbarLib.TaskbarList
-            ' HrInit must succeed before any other TaskbarList call.
-            objTbIndex = CType(Activator.CreateInstance(Runtime.InteropServices.Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarLib.TaskbarList)
-            objTbIndex.HrInit()
-            Dim Hand As IntPtr
-            ' Reading Handle creates the window handle of the default frmInstallation instance.
-            Hand = frmInstallation.Handle
-            objTbIndex.SetProgressState(CInt(Hand), TaskbarLib.TBPFLAG.TBPF_NOPROGRESS)
-        End If
+        Try
+            If Strings.Left(My.Computer.Info.OSVersion.ToString, 3) >= "6.1" Then
+                Dim objTbIndex As TaskbarLib.TaskbarList
+                ' HrInit must succeed before any other TaskbarList call.
+                objTbIndex = CType(Activator.CreateInstance(Runtime.InteropServices.Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarLib.TaskbarList)
+                objTbIndex.HrInit()
+                Dim Hand As IntPtr
+                ' Reading Handle creates the window handle of the default frmInstallation instance.
+                Hand = frmInstallation.Handle
+                objTbIndex.SetProgressState(CInt(Hand), TaskbarLib.TBPFLAG.TBPF_NOPROGRESS)
+            End If
+        Catch ex As Exception
+
+        End Try
         objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET", "PfadInstallation", My.Application.Info.DirectoryPath.ToString)
         ' Each showing of this form resets the phase to 0.
         objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET", "Phase", "0")

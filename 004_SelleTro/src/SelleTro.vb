@@ -72,15 +72,15 @@ Public Module SelleTro
 
         ' Folder, description, parameter and architecture are filled only for the local machine.
         ' For any other computer they stay Nothing and the rows carry empty fields there. This
-        ' runs outside the Try: OSLokalBestimmen must return at least four ";"-separated parts, or
-        ' index 3 throws to the caller.
+        ' runs outside the Try: OSLokalBestimmen must return all five ";"-separated parts, the
+        ' architecture last, or index 4 throws to the caller.
         If Computer.ToLower = System.Environment.MachineName.ToLower Then
             ComputerOS2 = OS_Erkennung2.OSLokalBestimmen(System.Environment.MachineName)
             ComputerOS = Split(ComputerOS2, ";")
             Verzeichnis = SpracheGUI.GetText(SpracheDiesesSystem, 819)
             Beschreibung = SpracheGUI.GetText(SpracheDiesesSystem, 819)
             Parameter = SpracheGUI.GetText(SpracheDiesesSystem, 819)
-            Architektur = ComputerOS(3)
+            Architektur = ComputerOS(4)
         End If
 
         Dim UpdateSession As WUApiLib.IUpdateSession2
@@ -382,6 +382,7 @@ Public Module SelleTro
 
                         'Produktkategorie
                         ErfassungChef = False
+                        Produkt = Nothing
 
                         ' A category starting with "windows" ends the loop right after being
                         ' written, except for KB 890830, so later categories are neither written
@@ -819,7 +820,7 @@ Public Module SelleTro
 
 
     Public Function EventLog(Text As String) As Boolean
-
+        Return EventLog10(Text)
     End Function
 
     ''' <summary>
@@ -1565,6 +1566,7 @@ Public Module SelleTro
                             Name_final.Append(Path.GetFileName(Verzeichnisinhalt.Name))
 
                             Dim CabDeploy As CabInfo = New CabInfo(Path.Combine(Ziel_final, Verzeichnisinhalt.Name))
+                            CabDeploy.Unpack(Verzeichnis_WSUS.ToString)
                             Dim myFiles As FileInfo()
 
                             myFiles = Verzeichnis_WSUS.GetFiles()
@@ -1582,13 +1584,13 @@ Public Module SelleTro
                                 If Path.GetExtension(myFiles(i).ToString) = ".msp" Then
                                     ' The third argument overwrites an existing target, so a rerun
                                     ' replaces the file instead of throwing.
-                                    File.Move(Verzeichnis_WSUS.ToString + "\" + myFiles(i).ToString,
+                                    FileIO.FileSystem.MoveFile(myFiles(i).FullName,
                                               Path.Combine(Ziel_final, Path.GetFileNameWithoutExtension(Verzeichnisinhalt.Name) & ".msp"), True)
                                     WSUSEndung = "msp"
                                 End If
 
                                 If Path.GetExtension(myFiles(i).ToString) = ".msi" Then
-                                    File.Move(Verzeichnis_WSUS.ToString + "\" + myFiles(i).ToString,
+                                    FileIO.FileSystem.MoveFile(myFiles(i).FullName,
                                               Path.Combine(Ziel_final, Path.GetFileNameWithoutExtension(Verzeichnisinhalt.Name) & ".msi"), True)
                                     WSUSEndung = "msi"
                                 End If
@@ -2647,7 +2649,7 @@ Public Module SelleTro
 
             Dim CounterBookmark As Integer
             ' Counts down so the newest entries come first.
-            For CounterBookmark = eventLogger.Entries.Count - 1 To 1 Step -1
+            For CounterBookmark = eventLogger.Entries.Count - 1 To 0 Step -1
 
                 If eventLogger.Entries(CounterBookmark).Source = "Get WSUS Content .NET" Then
                     Protokoll.WriteLine(CType(eventLogger.Entries(CounterBookmark).TimeGenerated, String) + ";" + eventLogger.Entries(CounterBookmark).Message)
