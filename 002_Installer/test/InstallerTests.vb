@@ -107,11 +107,26 @@ Public Class InstallerTests
         Assert.Contains("Label7=Veröffentlicht:", Ausgabe)
         Assert.Contains("Label5=Beschreibung:", Ausgabe)
 
-        Starten("abbruch")
+        Assert.Contains("Frage=Möchten Sie die Installation abbrechen?", Starten("abbruch"))
         Dim Registry As String() = Starten("lesen")
         Assert.Contains("Phase=0", Registry)
         Assert.Contains("Run=", Registry)
         Assert.Contains("RunOnce=", Registry)
+    End Sub
+
+    <Fact>
+    Public Sub Dritter_Knopf_startet_nach_Ja_Installer2_mit_Phase_4()
+        ' Installer2.exe, another program of the install folder: a stand-in that records its start.
+        Dim Installer2 As String = Path.Combine(Ordner, "Installer2.exe")
+        File.WriteAllText(Installer2, "#!/bin/sh" & vbLf & "echo gestartet > """ & Ordner & "/Installer2.log""" & vbLf)
+        Process.Start("chmod", "+x """ & Installer2 & """").WaitForExit()
+        Assert.Contains("Frage=" & New LangInstaller.TranslationOfflineInstaller().GetText("ENU", 111), Starten("problem"))
+        Assert.Contains("Phase=4", Starten("lesen"))
+        Dim Bis As Date = Now.AddSeconds(10)
+        Do Until File.Exists(Path.Combine(Ordner, "Installer2.log")) OrElse Now > Bis
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.True(File.Exists(Path.Combine(Ordner, "Installer2.log")))
     End Sub
 
     <Fact>

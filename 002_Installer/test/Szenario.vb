@@ -99,10 +99,30 @@ Module Szenario
                 Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\").SetValue("BELSATEC", "x")
                 DirectCast(Fenster, frmWillkommen).Button2.PerformClick()
             Case "abbruch/frmInstallation"
-                ' What the Yes to the picture's question runs.
-                Dim Abbruch As New Installation
-                Abbruch.Abbruch()
+                ' The picture's question, answered Yes.
+                If Gefragt Then Return
+                Gefragt = True
+                JaAntworten()
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(DirectCast(Fenster, frmInstallation).PictureBox1, {EventArgs.Empty})
+            Case "problem/frmWillkommen"
+                ' The third button's question (text 111), answered Yes.
+                If Gefragt Then Return
+                Gefragt = True
+                JaAntworten()
+                DirectCast(Fenster, frmWillkommen).Button3.PerformClick()
         End Select
+    End Sub
+
+    Private Gefragt As Boolean
+
+    ''' <summary>Prints the next message box's text and answers it with Yes.</summary>
+    Private Sub JaAntworten()
+        Antworten(Function(Box)
+                      If Box.GetType().Name <> "MessageBoxForm" Then Return False
+                      Console.WriteLine("Frage=" & CStr(Feld(Box, "msgbox_text")))
+                      Box.DialogResult = DialogResult.Yes
+                      Return True
+                  End Function)
     End Sub
 
 End Module
