@@ -23,13 +23,13 @@ Public Class Tools
         Registry.LocalMachine.CreateSubKey(Schlüssel.TrimEnd("\"c)).SetValue(Name, Wert)
     End Sub
 
-    ''' <summary>Writes Text as an information entry to the Application log; a failure is ignored.</summary>
+    ''' <summary>Writes Text as an information entry to the Application log under the source SelleTro's EventLog10 uses; a failure is ignored.</summary>
     Public Sub EventLog(Text As String)
         Try
-            If Not System.Diagnostics.EventLog.SourceExists("BELSATEC.NET") Then
-                System.Diagnostics.EventLog.CreateEventSource("BELSATEC.NET", "Application")
+            If Not System.Diagnostics.EventLog.SourceExists("Get WSUS Content .NET") Then
+                System.Diagnostics.EventLog.CreateEventSource("Get WSUS Content .NET", "Application")
             End If
-            System.Diagnostics.EventLog.WriteEntry("BELSATEC.NET", Text, EventLogEntryType.Information, 0)
+            System.Diagnostics.EventLog.WriteEntry("Get WSUS Content .NET", Text, EventLogEntryType.Information, 0)
         Catch ex As Exception
         End Try
     End Sub
