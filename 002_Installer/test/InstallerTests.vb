@@ -67,6 +67,27 @@ Public Class InstallerTests
     End Sub
 
     <Fact>
+    Public Sub Ohne_Administratorrechte_Hinweis_und_Ende()
+        ' The unprivileged user nobody, in an Xvfb of its own, with folders it may write.
+        For Each Unterordner As String In {"", "registry", "eventlog", "windir", "temp"}
+            Process.Start("chmod", "777 """ & Directory.CreateDirectory(Path.Combine(Ordner, Unterordner)).FullName & """").WaitForExit()
+        Next
+        Dim Info As New ProcessStartInfo("runuser", "-u nobody -- env HOME=""" & Ordner & """ MONO_IOMAP=all MONO_REGISTRY_PATH=""" & Path.Combine(Ordner, "registry") &
+                                         """ MONO_EVENTLOG_TYPE=local:""" & Path.Combine(Ordner, "eventlog") & """ windir=""" & Path.Combine(Ordner, "windir") &
+                                         """ temp=""" & Path.Combine(Ordner, "temp") & """ xvfb-run -a mono Installer.Tests.exe keinadmin") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Ordner}
+        Dim Ausgabe As String
+        Using Nobody As Process = Process.Start(Info)
+            Ausgabe = Nobody.StandardOutput.ReadToEnd()
+            Assert.True(Nobody.WaitForExit(60000))
+            Assert.True(Nobody.ExitCode = 0, Ausgabe)
+        End Using
+        Assert.Contains("Frage=Please run the installer as administrator.", Ausgabe)
+        ' The program ended before the welcome window wrote its folder.
+        Assert.Contains("PfadInstallation=", Starten("lesen"))
+    End Sub
+
+    <Fact>
     Public Sub Weiter_hält_Wiederherstellungspunkt_fest_und_zeigt_die_Installationslisten()
         File.WriteAllText(Path.Combine(Ordner, "LangUpdate.txt"), "DEU;1031")
         File.WriteAllLines(Path.Combine(Ordner, "SP.csv"), {"sp1.exe;/quiet;de-de;w61"})

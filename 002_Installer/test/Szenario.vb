@@ -50,6 +50,8 @@ Module Szenario
                                           End Try
                                       End Sub
                 Takt.Start()
+                ' Without administrator rights the welcome window tells so at its start.
+                If Argumente(0) = "keinadmin" Then JaAntworten()
                 frmWillkommen.Main()
         End Select
     End Sub
