@@ -249,6 +249,7 @@ Public Module SelleTro
                             KBNummer = (SearchResult.Updates.Item(i1).KBArticleIDs.Item(0).ToString)
                         Catch ex As Exception
                             Ausgabe.Append(SpracheGUI.GetText(SpracheDiesesSystem, 0))
+                            KBNummer = SpracheGUI.GetText(SpracheDiesesSystem, 0)
                             Ausgabe.Append(";")
                         End Try
 
@@ -270,6 +271,7 @@ Public Module SelleTro
                             Ausgabe.Append(";")
                         Catch ex As Exception
                             Ausgabe.Append(SpracheGUI.GetText(SpracheDiesesSystem, 0))
+                            Hyperlinks = SpracheGUI.GetText(SpracheDiesesSystem, 0)
                             Ausgabe.Append(";")
                         End Try
 
@@ -2259,19 +2261,19 @@ Public Module SelleTro
 
         Dim Quelle As String = Installationsverzeichnis
 
-        ' With Portable.txt in the install folder, the update folder is "Updates" under the
+        ' With Portable.txt in the install folder, the update folder is "Updates\" under the
         ' install folder. Otherwise it is the "Ziel" registry value.
         If File.Exists(Path.Combine(Installationsverzeichnis, "Portable.txt")) = False Then
             Produktupdateverzeichnis = Zielverzeichnis
         End If
 
         If File.Exists(Path.Combine(Installationsverzeichnis, "Portable.txt")) Then
-            Produktupdateverzeichnis = Path.Combine(Installationsverzeichnis, "Updates")
+            Produktupdateverzeichnis = Path.Combine(Installationsverzeichnis, "Updates\")
         End If
 
         Dim Verzeichnis As DirectoryInfo
-        ' Creates the parent of the update folder. With the trailing backslash on "Ziel", this is
-        ' the folder itself: "D:\Updates\" creates "D:\Updates".
+        ' Creates the parent of the update folder. With the trailing backslash, this is the folder
+        ' itself: "D:\Updates\" creates "D:\Updates".
         Verzeichnis = New DirectoryInfo(Path.GetDirectoryName(Produktupdateverzeichnis))
         Try
             If (Verzeichnis.Exists = False) Then

@@ -55,6 +55,8 @@ Public Class ScanSoftwareTests
                      File.ReadAllLines(Ziel & "Updates.csv"))
 
         Assert.Equal(String.Format(Windows, "Versteckt"), Scan(Katalog, Ziel, {}, {})(1))
+        ' Without hiding, the scan reaches the update without KB and info link; its row takes neither from the update before.
+        Assert.Equal("windows10.0-x64_5e6f7a8b.cab;;" & Zeile & "Ohne KB.;Keine Angabe;" & Datum & ";Ohne KB;Keine Angabe", File.ReadAllLines(Ziel & "Updates.csv").Last)
         ' A KB in both lists ends visible, as unhiding runs after hiding.
         Assert.Equal(String.Format(Windows, "Sichtbar"), Scan(Katalog, Ziel, {"kb_5034441"}, {"kb_5034441"})(1))
         Assert.Equal(String.Format(Windows, "Sichtbar"), Scan(Katalog, Ziel, {}, {})(1))
@@ -64,10 +66,10 @@ Public Class ScanSoftwareTests
     Public Sub ScanSoftware_trägt_erfasste_und_ausgeschlossene_Dateien_nicht_ein()
         Dim Ziel As String = Updateordner()
         Vorbereiten("Ziel", Ziel)
-        File.WriteAllText(Ziel & "Exclude.txt", "word-x-none")
+        File.WriteAllLines(Ziel & "Exclude.txt", {"word-x-none", "windows10.0-x64_5e6f7a8b.cab"})
         File.WriteAllText(Ziel & "Updates.csv", "WINDOWS10.0-KB5034441-X64_3E2B81F0.CAB;win1064" & vbCrLf)
 
-        Assert.Equal(2, Scan(KatalogKopie(), Ziel, {}, {}).Count)
+        Assert.Equal(3, Scan(KatalogKopie(), Ziel, {}, {}).Count)
         Assert.Equal({"WINDOWS10.0-KB5034441-X64_3E2B81F0.CAB;win1064"}, File.ReadAllLines(Ziel & "Updates.csv"))
         ' A scan file that cannot be registered ends the scan quietly, without rows.
         Assert.Empty(Scan(Ziel & "fehlt.cab", Ziel, {}, {}))

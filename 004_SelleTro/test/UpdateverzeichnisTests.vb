@@ -83,11 +83,10 @@ Public Class UpdateverzeichnisTests
         Assert.Equal("eigene Zeile", File.ReadAllText(Ziel & "Updates.csv"))
         Assert.Equal("neu", File.ReadAllText(Ziel & "Exclude.txt"))
 
-        ' Portable: the update folder is "Updates" in the install folder, whatever Ziel says.
+        ' Portable: the update folder "Updates" in the install folder is made and filled, whatever Ziel says.
         File.WriteAllText(Programm & "Portable.txt", "")
-        Directory.CreateDirectory(Programm & "Updates")
         UpdateverzeichnisNeuAnlegen()
-        Assert.Equal("neu", File.ReadAllText(Path.Combine(Programm, "Updates", "Exclude.txt")))
+        Assert.All(Dateien, Sub(Name) Assert.Equal("neu", File.ReadAllText(Path.Combine(Programm, "Updates", Name))))
     End Sub
 
 End Class
