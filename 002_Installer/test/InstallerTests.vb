@@ -137,10 +137,7 @@ Public Class InstallerTests
 
     <Fact>
     Public Sub Dritter_Knopf_startet_nach_Ja_Installer2_mit_Phase_4()
-        ' Installer2.exe, another program of the install folder: a stand-in that records its start.
-        Dim Installer2 As String = Path.Combine(Ordner, "Installer2.exe")
-        File.WriteAllText(Installer2, "#!/bin/sh" & vbLf & "echo gestartet > """ & Ordner & "/Installer2.log""" & vbLf)
-        Process.Start("chmod", "+x """ & Installer2 & """").WaitForExit()
+        ' Installer2.exe, another program of the install folder: its stand-in (stubs/BELSATEC) records its start in Installer2.log.
         Assert.Contains("Frage=" & New LangInstaller.TranslationOfflineInstaller().GetText("ENU", 111), Starten("problem"))
         Assert.Contains("Phase=4", Starten("lesen"))
         Dim Bis As Date = Now.AddSeconds(10)

@@ -133,10 +133,7 @@ Public Class frmSetupTests
     <InlineData("0", "1", "DEU;1031")>
     Public Sub Weiter_schreibt_Parameter_txt_startet_BELSATEC_und_endet(Portable As String, Deutsch As String, Sprachfeld As String)
         Dim Ordner As String = AusgabeKopieren("setup")
-        ' The main program is not in this repository: a stand-in that records its start.
-        Dim Hauptprogramm As String = Path.Combine(Ordner, "BELSATEC.exe")
-        File.WriteAllText(Hauptprogramm, "#!/bin/sh" & vbLf & "echo gestartet > """ & Ordner & "/gestartet.txt""" & vbLf)
-        Process.Start("chmod", "+x """ & Hauptprogramm & """").WaitForExit()
+        ' The main program is not in this repository: its stand-in (stubs/BELSATEC) records its start in BELSATEC.log.
         Dim Programmordner As String = Path.Combine(Ordner, "ziel")
 
         Dim Ergebnis = TestKit.Kind(Path.Combine(Ordner, "Setup.Tests.exe"), "weiter """ & Programmordner & """ " & Portable & " " & Deutsch, Ordner)
@@ -145,10 +142,10 @@ Public Class frmSetupTests
         Dim Update As String = If(Portable = "1", Path.Combine(Benutzer, "Downloads", "BELSATEC", "Updates"), "C:\Updates")
         Assert.Equal({Programmordner & "," & Update & "," & Sprachfeld & "," & Portable}, File.ReadAllLines(Path.Combine(Ordner, "Parameter.txt")))
         Dim Bis As Date = Now.AddSeconds(10)
-        Do Until File.Exists(Path.Combine(Ordner, "gestartet.txt")) OrElse Now > Bis
+        Do Until File.Exists(Path.Combine(Ordner, "BELSATEC.log")) OrElse Now > Bis
             Thread.Sleep(100)
         Loop
-        Assert.True(File.Exists(Path.Combine(Ordner, "gestartet.txt")))
+        Assert.True(File.Exists(Path.Combine(Ordner, "BELSATEC.log")))
     End Sub
 
     <Fact>
