@@ -230,17 +230,18 @@ Public Class frmSetup
                     startInfo.UseShellExecute = True
                     startInfo.WindowStyle = ProcessWindowStyle.Normal
                     ' The started process is not awaited. The End below runs whether or not the
-                    ' start succeeded.
+                    ' start succeeded; a failed start is shown first.
                     Dim p As Process = Process.Start(startInfo)
                     p = Nothing
                     startInfo = Nothing
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, vbCritical + vbSystemModal, "Setup")
                 End Try
 
                 End
             Catch ex As Exception
-
+                ' Parameter.txt could not be written: the user is told, and the window stays open.
+                MsgBox(ex.Message, vbCritical + vbSystemModal, "Setup")
             End Try
 
         End If

@@ -117,15 +117,30 @@ Public Class frmSetupTests
         Sprache.Text = Sprache.Items(1).ToString
         Element(Of TextBox)("txtProgrammverzeichnis").Text = Ordner
         Dim Meldung As String = Nothing
-        Antworten(Function(Box)
-                      If Box.GetType().Name <> "MessageBoxForm" Then Return False
-                      Meldung = CStr(Feld(Box, "msgbox_text"))
-                      Box.Close()
-                      Return True
-                  End Function)
+        Dim Lesen As Func(Of Form, Boolean) =
+            Function(Box)
+                If Box.GetType().Name <> "MessageBoxForm" Then Return False
+                Meldung = CStr(Feld(Box, "msgbox_text"))
+                Box.Close()
+                Return True
+            End Function
+        Antworten(Lesen)
         Element(Of Button)("btnWeiter").PerformClick()
         Assert.Equal("Aus technischen Gründen kann nicht das gleiche Programmverzeichnis verwendet werden. Bitte wählen Sie ein anderes Verzeichnis.", Meldung)
         Assert.True(Fenster.Visible)
+
+        ' A folder in the place of Parameter.txt beside Setup: the file cannot be written, and the user is told.
+        Dim Sperre As String = Directory.CreateDirectory(Path.Combine(AusgabeOrdner(), "Parameter.txt")).FullName
+        Try
+            Element(Of TextBox)("txtProgrammverzeichnis").Text = NeuerOrdner("ziel")
+            Meldung = Nothing
+            Antworten(Lesen)
+            Element(Of Button)("btnWeiter").PerformClick()
+            Assert.Contains("Parameter.txt", Meldung)
+            Assert.True(Fenster.Visible)
+        Finally
+            Directory.Delete(Sperre)
+        End Try
     End Sub
 
     <Theory>
