@@ -29,7 +29,7 @@ Public Class MyPrograminitialization
             ' without taskbar progress.
             Dim taskbar As TaskbarList = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarList)
             taskbar = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarList)
-            If Strings.Left(My.Computer.Info.OSVersion.ToString, 3) >= "6.1" Then
+            If New Version(My.Computer.Info.OSVersion) >= New Version(6, 1) Then
                 'Ab Win7
                 taskbar.HrInit()
                 taskbar.SetProgressState(CInt(frmInstallation.Handle), TBPFLAG.TBPF_NORMAL)
@@ -49,7 +49,7 @@ Public Class MyPrograminitialization
 
                 Dim taskbar As TaskbarList = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarList)
                 taskbar = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarList)
-                If Strings.Left(My.Computer.Info.OSVersion.ToString, 3) >= "6.1" Then
+                If New Version(My.Computer.Info.OSVersion) >= New Version(6, 1) Then
                     'Ab Win7
                     taskbar.SetProgressValue(CInt(frmBegrüßung.Handle), CType(i, UInt64), CType(100, UInt64))
                     Thread.Sleep(1)

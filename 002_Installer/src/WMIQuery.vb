@@ -12,13 +12,16 @@ Public Class WMIQuery
 
         Try
 
-            Dim WMIObjekt As New ManagementObjectSearcher(WMIAbfrage)
             ' Only the first matching object is read; with no match or an error the function
-            ' returns Nothing.
-            For Each Objekt As ManagementObject In WMIObjekt.Get
-                LokaleWMIAbfrage = CStr(Objekt.Item(Ergebnis).ToString)
-                Exit For
-            Next Objekt
+            ' returns Nothing. Searcher, results and object are disposed on leaving.
+            Using WMIObjekt As New ManagementObjectSearcher(WMIAbfrage), Ergebnisse As ManagementObjectCollection = WMIObjekt.Get
+                For Each Objekt As ManagementObject In Ergebnisse
+                    Using Objekt
+                        LokaleWMIAbfrage = CStr(Objekt.Item(Ergebnis).ToString)
+                    End Using
+                    Exit For
+                Next Objekt
+            End Using
         Catch ex As Exception
             ' Errors are only shown to the user, never rethrown, so callers must handle a Nothing
             ' result.

@@ -5,8 +5,9 @@ Public Class frmWillkommen
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
             Try
-                Dim RegistryEntry3 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
-                RegistryEntry3.DeleteValue("BELSATEC")
+                Using RegistryEntry3 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
+                    RegistryEntry3.DeleteValue("BELSATEC")
+                End Using
             Catch ex As Exception
 
             End Try
@@ -49,29 +50,33 @@ Public Class frmWillkommen
         Dim Daten_Lesen As Sprache_GUI
         Try
             ' Phase 0 or a missing value means a fresh start, so the Run and RunOnce autostart
-            ' entries are removed. DeleteValue throws when the value does not exist.
+            ' entries are removed. A missing Run value is skipped; DeleteValue throws when the
+            ' RunOnce value does not exist.
             If objekt_Tools.RegLesen("Software\Solvaren\BELSATEC.NET\", "Phase") = "0" Or
                 objekt_Tools.RegLesen("Software\Solvaren\BELSATEC.NET\", "Phase") = Nothing Then
                 Try
-                    Dim RegistryEntry3 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
-                    RegistryEntry3.DeleteValue("BELSATEC")
-                    Dim RegistryEntry4 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
-                    RegistryEntry4.DeleteValue("BELSATEC")
+                    Using RegistryEntry3 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
+                        RegistryEntry3.DeleteValue("BELSATEC", False)
+                    End Using
+                    Using RegistryEntry4 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
+                        RegistryEntry4.DeleteValue("BELSATEC")
+                    End Using
                 Catch ex As Exception
                     ' If this retry throws as well, the outer catch sets Phase to 0.
-                    Dim RegistryEntry2 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
-                    RegistryEntry2.DeleteValue("BELSATEC")
-                    Dim RegistryEntry As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
-                    RegistryEntry.DeleteValue("BELSATEC")
+                    Using RegistryEntry2 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
+                        RegistryEntry2.DeleteValue("BELSATEC")
+                    End Using
+                    Using RegistryEntry As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
+                        RegistryEntry.DeleteValue("BELSATEC")
+                    End Using
                 End Try
             End If
         Catch ex As Exception
             objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET", "Phase", "0")
         End Try
         Try
-            ' This compares the first three characters as text, not as a number; "6.1.7601" gives
-            ' "6.1".
-            If Strings.Left(My.Computer.Info.OSVersion.ToString, 3) >= "6.0" Then VistaUndHöher = True
+            ' This compares the version as numbers, so "10.0.19045.0" counts as 6.0 and higher.
+            If New Version(My.Computer.Info.OSVersion) >= New Version(6, 0) Then VistaUndHöher = True
             ' Each line's first comma field is split on ";" into code and LCID, as in "ENU;1033".
             ' The last line wins and is also stored as GUI. A missing file throws and falls back
             ' to ENU below.
@@ -119,8 +124,9 @@ Public Class frmWillkommen
                     Dim RunOnce_Files As System.IO.FileInfo()
                     RunOnce_Files = Zielordner.GetFiles("BELSATEC_Start_*.bat", System.IO.SearchOption.TopDirectoryOnly)
                     Try
-                        Dim RegistryEntry As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
-                        RegistryEntry.DeleteValue("BELSATEC")
+                        Using RegistryEntry As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
+                            RegistryEntry.DeleteValue("BELSATEC")
+                        End Using
                     Catch ex As Exception
                         ' Exit Try leaves only this inner Try, so the batch files below are still
                         ' deleted.
@@ -142,9 +148,10 @@ Public Class frmWillkommen
         ' Phase 0 in that case.
         Try
             Dim Lese_Reg_Key_Pfad = "Software\Solvaren\BELSATEC.NET\"
-            Dim Reg_Key As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(Lese_Reg_Key_Pfad)
-            Dim Reg_Wert As String
-            Reg_Wert = CStr(Reg_Key.GetValue("Phase"))
+            Using Reg_Key As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(Lese_Reg_Key_Pfad)
+                Dim Reg_Wert As String
+                Reg_Wert = CStr(Reg_Key.GetValue("Phase"))
+            End Using
         Catch ex As Exception
             objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET\", "Phase", "0")
         End Try
@@ -209,7 +216,7 @@ Public Class frmWillkommen
 
         End Try
         Try
-            If Strings.Left(My.Computer.Info.OSVersion.ToString, 3) >= "6.1" Then
+            If New Version(My.Computer.Info.OSVersion) >= New Version(6, 1) Then
                 Dim objTbIndex As TaskbarLib.TaskbarList
                 ' HrInit must succeed before any other TaskbarList call.
                 objTbIndex = CType(Activator.CreateInstance(Runtime.InteropServices.Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarLib.TaskbarList)

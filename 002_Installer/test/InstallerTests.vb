@@ -51,6 +51,8 @@ Public Class InstallerTests
 
     <Fact>
     Public Sub Willkommen_ohne_LangUpdate_englisch_mit_Version_und_schreibt_Pfad_und_Phase()
+        ' A fresh start removes the RunOnce autostart value also when there is no Run value.
+        Starten("setzen RunOnce=x")
         Dim Ausgabe As String() = Starten("zeigen")
         Assert.Contains("Text=BELSATEC offline installer", Ausgabe)
         Assert.Contains("Label1=Welcome", Ausgabe)
@@ -64,6 +66,7 @@ Public Class InstallerTests
         Assert.Contains("GUI=", Registry)
         Assert.Contains("Phase=0", Registry)
         Assert.Contains("PfadInstallation=" & Ordner, Registry)
+        Assert.Contains("RunOnce=", Registry)
     End Sub
 
     <Fact>
