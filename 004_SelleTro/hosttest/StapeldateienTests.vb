@@ -29,7 +29,7 @@ Public Class StapeldateienTests
             Assert.False(File.Exists(Path.Combine(Umgebung.Temp, "WimInfo.txt")))
             Dim Dism As String = Path.Combine(Umgebung.Windir, "system32\dism.exe")
             Assert.Equal({"@echo off", "cls", "pushd " & Path.GetDirectoryName(Dism),
-                          """" & Dism & """ /get-wiminfo /wimfile:" & Path.Combine(Ziel, "DVD", "sources", "Install.wim") & ">>" & Umgebung.Temp & "\WimInfo.txt"},
+                          """" & Dism & """ /get-wiminfo /wimfile:" & Path.Combine(Ziel, "DVD", "sources", "Install.wim") & ">>""" & Umgebung.Temp & "\WimInfo.txt"""},
                          File.ReadAllLines(Path.Combine(Umgebung.Temp, "WimInfo.bat")))
         End Using
     End Sub
@@ -71,6 +71,12 @@ Public Class StapeldateienTests
             Assert.Equal("""" & Dism & """ /Unmount-Wim /Mountdir:""" & Einhängen & """ /commit", File.ReadAllLines(Path.Combine(Umgebung.Temp, "WIM.bat"))(2))
             Assert.Equal("""" & Dism & """ /cleanup-Wim", File.ReadAllLines(Path.Combine(Umgebung.Temp, "WIM_Problem.bat"))(2))
             Assert.Equal("""" & Dism & """ /cleanup-Wim", File.ReadAllLines(Path.Combine(Umgebung.Temp, "WIM_Cleanup.bat"))(2))
+
+            ' Converting an ESD removes an old WIM first; the export batch cannot start here, and the caller learns it.
+            Dim Wim As String = Path.Combine(Updates, "install.wim")
+            File.WriteAllText(Wim, "alt")
+            Assert.ThrowsAny(Of Exception)(Sub() ESD_zu_WIM_konvertieren(Dism, Wim, Path.Combine(Updates, "install.esd"), "1", Updates))
+            Assert.False(File.Exists(Wim))
         End Using
     End Sub
 

@@ -37,8 +37,8 @@ Public Class UpdateordnerTests
             Dim Programm As String = NeuerOrdner("programm")
             Lauf.Setzen(Belsatec, "Ziel", Ziel)
             Lauf.Setzen(Belsatec, "Installationspfad", Programm)
-            ' Only the last line of Sequenz.csv counts; its entries are matched with the KB column.
-            File.WriteAllLines(Path.Combine(Umgebung.Temp, "Sequenz.csv"), {"5034443", "5034442;5034441"})
+            ' Only the last line of Sequenz.csv counts; its file names are matched with the file column.
+            File.WriteAllLines(Path.Combine(Umgebung.Temp, "Sequenz.csv"), {"c.msu", "b.msu;a.msu"})
             Sequenz_schreiben("Paket.seq", GetText10(5), "Zwei Updates", "9000001", "Paket", "https://support.example/9000001")
             Assert.Equal({"b.msu;/quiet;DEU;win1164", "a.msu;/quiet /norestart;DEU;win1164"}, File.ReadAllLines(Path.Combine(Ziel, "Paket.seq")))
             Assert.Equal("Paket.seq;seq;seq;DEU;prereq;Zwei Updates;9000001;" & Now.ToShortDateString & ";Paket;https://support.example/9000001", File.ReadAllLines(Path.Combine(Ziel, "Updates.csv")).Last())

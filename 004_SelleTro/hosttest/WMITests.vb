@@ -1,3 +1,4 @@
+Imports System.IO
 Imports Xunit
 
 ''' <summary>Job 1: the WMI readings of OS_Erkennung, WMIQuery and PrüfungHDD, answered from Daten/WMI.</summary>
@@ -9,10 +10,16 @@ Public Class WMITests
             Dim Lokal As String() = New OS_Erkennung().OSLokalBestimmen(Environment.MachineName).Split(";"c)
             Assert.Equal({"win1164", "DEU", "10.0.22631"}, Lokal.Take(3))
             Assert.Equal("64", Lokal(4))
-            ' SERVER2 answers from its own folder; the remote result has no OS code but the caption.
+            ' SERVER2 answers from its own folder; the remote result has the architecture, no OS code, but the caption.
             Dim Entfernt As String() = New OS_Erkennung().OSRemoteBestimmen("SERVER2").Split(";"c)
-            Assert.Equal({"", "ENU", "6.1.7601"}, Entfernt.Take(3))
+            Assert.Equal({"64", "ENU", "6.1.7601"}, Entfernt.Take(3))
             Assert.Equal("Microsoft Windows Server 2008 R2 Standard", Entfernt(4))
+
+            ' A 64-bit Windows 7 stays win764.
+            Dim Windows7 As String = NeuerOrdner("wmi")
+            File.WriteAllLines(Path.Combine(Windows7, "Win32_OperatingSystem.txt"), {"Version=6.1.7601", "OSLanguage=1031", "OSArchitecture=64-bit"})
+            Environment.SetEnvironmentVariable("WMI_DATA", Windows7)
+            Assert.Equal("win764", New OS_Erkennung().OSLokalBestimmen(Environment.MachineName).Split(";"c)(0))
         End Using
     End Sub
 

@@ -77,10 +77,10 @@ Public Module BGW_Funktionen
                 ' aktuelle Datenzeile einlesen und in string-Liste übergeben
                 Dim currentRow = MyReader.ReadFields()
 
-                ' This is a case-insensitive substring test. For example, entry "1234567" matches
-                ' "...\windows10.0-kb1234567-x64.msu". Because any path containing "kb" plus the
-                ' entry is hit, entry "12345" would match the same file.
-                If InStr(1, sAusnahme.ToString, "kb" & currentRow(0), CompareMethod.Text) > 0 Then
+                ' This is a case-insensitive test for "kb" plus the entry, not followed by a further
+                ' digit. For example, entry "1234567" matches "...\windows10.0-kb1234567-x64.msu",
+                ' while entry "12345" does not.
+                If Text.RegularExpressions.Regex.IsMatch(sAusnahme, "kb" & Text.RegularExpressions.Regex.Escape(currentRow(0)) & "(?!\d)", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                     bAusnahme = CBool(True)
                     ' The first hit ends the scan, and the package is left out.
                     Exit While
@@ -184,7 +184,7 @@ Public Module BGW_Funktionen
             Starten = Process.Start(Ausführen)
             Starten.WaitForExit()
 
-            Dim oMountPath As DirectoryInfo = New DirectoryInfo(sMountverzeichnis)
+            Dim oMountPath As DirectoryInfo = New DirectoryInfo(MountDir)
             If oMountPath.Exists Then
                 oMountPath.Delete(True)
                 oMountPath = Nothing
@@ -221,7 +221,7 @@ Public Module BGW_Funktionen
 
         ' ">>" appends to the file, which is why it is deleted beforehand so that it holds only
         ' this run's table.
-        Dim dism_call As String = "dism.exe /image:" & sMountverzeichnis & " /get-packages /format:table >>" & Environment.GetEnvironmentVariable("temp").ToString + "\Integration.txt"
+        Dim dism_call As String = "dism.exe /image:" & sMountverzeichnis & " /get-packages /format:table >>""" & Environment.GetEnvironmentVariable("temp").ToString + "\Integration.txt"""
 
         ' Pfade und Datein löschen, wenn vorhanden
         ' ----------------------------------------
@@ -248,7 +248,7 @@ Public Module BGW_Funktionen
         datei.WriteLine(dism_call)
         ' "start" hands the text file to its associated program and returns at once. WaitForExit
         ' below therefore waits for the batch, not for the viewer.
-        datei.WriteLine("start" & " " & Environment.GetEnvironmentVariable("temp").ToString + "\Integration.txt")
+        datei.WriteLine("start """" """ & Environment.GetEnvironmentVariable("temp").ToString + "\Integration.txt""")
 
         datei.Close()
         datei = Nothing
@@ -348,7 +348,7 @@ Public Module BGW_Funktionen
             Starten = Process.Start(Ausführen)
             Starten.WaitForExit()
 
-            Dim oMountPath As DirectoryInfo = New DirectoryInfo(sMountverzeichnis)
+            Dim oMountPath As DirectoryInfo = New DirectoryInfo(MountDir)
             If oMountPath.Exists Then
                 oMountPath.Delete(True)
                 oMountPath = Nothing
@@ -370,7 +370,7 @@ Public Module BGW_Funktionen
             Starten = Process.Start(Ausführen)
             Starten.WaitForExit()
 
-            Dim oMountPath As DirectoryInfo = New DirectoryInfo(sMountverzeichnis)
+            Dim oMountPath As DirectoryInfo = New DirectoryInfo(MountDir)
             If oMountPath.Exists Then
                 oMountPath.Delete(True)
                 oMountPath = Nothing
@@ -438,7 +438,7 @@ Public Module BGW_Funktionen
             Starten = Process.Start(Ausführen)
             Starten.WaitForExit()
 
-            Dim oMountPath As DirectoryInfo = New DirectoryInfo(sMountverzeichnis)
+            Dim oMountPath As DirectoryInfo = New DirectoryInfo(MountDir)
             If oMountPath.Exists Then
                 oMountPath.Delete(True)
                 oMountPath = Nothing
@@ -552,7 +552,7 @@ Public Module BGW_Funktionen
         datei.Close()
 
         Try
-            If (File.Exists(WIM)) = True Then File.Delete(WIM)
+            If (File.Exists(PfadWIM)) = True Then File.Delete(PfadWIM)
 
             Dim Programm As String = Environment.GetEnvironmentVariable("temp").ToString + "\WIM.bat"
             Dim Argumente As String = ""
@@ -564,16 +564,16 @@ Public Module BGW_Funktionen
             Try
 
                 ' Only DVD\sources\Install.esd under Updateverzeichnis is deleted, whatever
-                ' PfadESD named. The deletion follows once the batch has exited, without regard to
-                ' the DISM result, and a failed delete is ignored.
-                File.Delete(Path.Combine(Updates, "DVD\sources\Install.esd"))
+                ' PfadESD named. The deletion follows once the batch has exited with DISM's exit
+                ' code 0, and a failed delete is ignored.
+                If Starten.ExitCode = 0 Then File.Delete(Path.Combine(Updates, "DVD\sources\Install.esd"))
 
             Catch ex As Exception
 
             End Try
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -627,7 +627,7 @@ Public Module BGW_Funktionen
                 ' This blocks until the export ends, and no result is checked.
                 Starten.WaitForExit()
             Catch ex As Exception
-
+                Throw
             End Try
         Catch ex As Exception
             Dim Programm As String = Environment.GetEnvironmentVariable("temp").ToString + "\WIM_Problem.bat"

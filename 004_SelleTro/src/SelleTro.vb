@@ -95,8 +95,9 @@ Public Module SelleTro
         Dim updCol As Object
 
         Try
-            ' Passing the computer name creates the session on that machine. Any error not caught
-            ' locally below ends the scan silently, and the rows collected so far are returned.
+            ' Passing the computer name creates the session on that machine. An error before the
+            ' search has returned goes on to the caller. Any later error not caught locally below
+            ' ends the scan silently, and the rows collected so far are returned.
             UpdateSession = CreateObject("Microsoft.Update.Session", Computer)
             UpdateSearcher = UpdateSession.CreateUpdateSearcher()
 
@@ -809,6 +810,9 @@ Public Module SelleTro
 
 
         Catch ex As Exception
+            ' Without a search result the session or the search failed, and that goes on to the
+            ' caller; a failure after the search ends the scan with the rows collected so far.
+            If SearchResult Is Nothing Then Throw
         Finally
 
         End Try
@@ -874,20 +878,20 @@ Public Module SelleTro
         Dim g As Integer
 
         Dim DateinameMitPfad As String
-        Dim OutdatedListe As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Infos.txt", False, System.Text.Encoding.UTF8)
-        Dim InfosListe As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
 
         Dim key2 As RegistryKey
         Dim Content_Dir_Was As String
         Dim SQL_Server As String
         Dim SQL_Name As String
         ' Runs outside the Try. On a machine without the update-server setup key, key2 is Nothing
-        ' and the next line throws to the caller.
+        ' and the next line throws to the caller, before the output files are opened.
         key2 = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Update Services\Server\Setup\")
 
         Content_Dir_Was = key2.GetValue("ContentDir")
         SQL_Server = key2.GetValue("SqlServerName")
         SQL_Name = key2.GetValue("SqlDatabaseName")
+        Dim OutdatedListe As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Infos.txt", False, System.Text.Encoding.UTF8)
+        Dim InfosListe As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
 
 
         '''Datenbankzugriffe WSUSv3 bzw. WSUSv2 oder WSUSv1
@@ -943,10 +947,10 @@ Public Module SelleTro
                 myOleDbCommand2 = Nothing
                 myOleDbDataReader2 = Nothing
 
-                ' Unused slots stay Nothing and Array.Sort puts nulls first, so after sorting the
-                ' last slot holds the greatest value read. With no rows it is Nothing, and the
-                ' next query receives an empty string.
-                Array.Sort(UpdateRevisionen)
+                ' The IDs are sorted by their number. Unused slots stay Nothing and count as 0, so
+                ' after sorting the last slot holds the greatest ID read. With no rows it is
+                ' Nothing, and the next query receives an empty string.
+                Array.Sort(UpdateRevisionen, Function(x, y) Val(x).CompareTo(Val(y)))
                 UpdateFileName = UpdateRevisionen(UpdateRevisionen.Length - 1)
 
                 'EXE-Dateinamen ermitteln, wenn sie vorhanden sind
@@ -1053,7 +1057,7 @@ Public Module SelleTro
                 myOleDbCommand2 = Nothing
                 myOleDbDataReader2 = Nothing
 
-                Array.Sort(UpdateRevisionen)
+                Array.Sort(UpdateRevisionen, Function(x, y) Val(x).CompareTo(Val(y)))
                 UpdateFileName = UpdateRevisionen(UpdateRevisionen.Length - 1)
 
                 'EXE-Dateinamen ermitteln, wenn sie vorhanden sind
@@ -1145,7 +1149,7 @@ Public Module SelleTro
                 myOleDbCommand2 = Nothing
                 myOleDbDataReader2 = Nothing
 
-                Array.Sort(UpdateRevisionen)
+                Array.Sort(UpdateRevisionen, Function(x, y) Val(x).CompareTo(Val(y)))
                 UpdateFileName = UpdateRevisionen(UpdateRevisionen.Length - 1)
 
                 'EXE-Dateinamen ermitteln, wenn sie vorhanden sind
@@ -1715,9 +1719,9 @@ Public Module SelleTro
         Dim Ausgabe_final_neu As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Veraltet.txt", True, System.Text.Encoding.UTF8)
         Dim Kill_final_neu As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Kill.txt", False, System.Text.Encoding.UTF8)
 
-        ' Infos.txt must exist in temp, and every row needs at least six fields. This reader has
-        ' no Catch, so a missing file or a short row throws out of the function before anything is
-        ' deleted.
+        ' Infos.txt must exist in temp. Its rows are laid out as ScanSoftware's, or as
+        ' DateienErmitteln writes them, "UpdateID;file name". This reader has no Catch, so a
+        ' missing file or another short row throws out of the function before anything is deleted.
         Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(KillUpdates)
 
             MyReader.TextFieldType = FileIO.FieldType.Delimited
@@ -1728,9 +1732,9 @@ Public Module SelleTro
             While Not (MyReader.EndOfData)
 
                 currentRow = MyReader.ReadFields()
-                ' Only the file name part of the sixth field is kept, so a full path there still
-                ' matches the bare names in the folder.
-                Ausgabe_final_neu.WriteLine(Path.GetFileName(currentRow(5)))
+                ' Only the file name part of the sixth field, or of the second in a row of two, is
+                ' kept, so a full path there still matches the bare names in the folder.
+                Ausgabe_final_neu.WriteLine(Path.GetFileName(currentRow(If(currentRow.Length = 2, 1, 5))))
 
             End While
         End Using
@@ -3273,7 +3277,7 @@ Public Module SelleTro
 #Region "Updaterollup - Malwarefinder"
     ''' <summary>
     ''' True when the lower-cased file name contains "kb" followed by the first field of any
-    ''' Exclude_KB.txt line. The match is a substring match, so "123" also matches "kb1234.cab".
+    ''' Exclude_KB.txt line and no further digit, so "123" matches "kb123.cab" but not "kb1234.cab".
     ''' False when no line matches.
     ''' </summary>
     Public Function KBAusgeschlossen(Datei As String) As Boolean
@@ -3303,7 +3307,7 @@ Public Module SelleTro
             'Loop durch die einzelnen Zeilen der Datei
             While Not (MyReader2.EndOfData)
                 currentRow2 = MyReader2.ReadFields()
-                If (InStr(Datei2, "kb" & currentRow2(0), CompareMethod.Text)) > 0 Then
+                If Text.RegularExpressions.Regex.IsMatch(Datei2, "kb" & Text.RegularExpressions.Regex.Escape(currentRow2(0)) & "(?!\d)", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                     Return True
                 End If
             End While
@@ -3346,7 +3350,7 @@ Public Module SelleTro
             DISMVerzeichnis.WriteLine("@echo off")
             DISMVerzeichnis.WriteLine("cls")
             DISMVerzeichnis.WriteLine("pushd " + Path.GetDirectoryName(DISMPfad))
-            DISMVerzeichnis.WriteLine("""" & DISMPfad & """" + " /get-wiminfo /wimfile:" + Installationsverzeichnis + ">>" + System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.txt")
+            DISMVerzeichnis.WriteLine("""" & DISMPfad & """" + " /get-wiminfo /wimfile:" + Installationsverzeichnis + ">>""" + System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.txt""")
             DISMVerzeichnis.Close()
             DISMVerzeichnis = Nothing
         Catch ex As Exception
@@ -3660,10 +3664,10 @@ Public Module SelleTro
                 While Not MyReader.EndOfData
                     currentRow = MyReader.ReadFields()
 
-                    ' Each listed name is compared with the file name part of column 6 in every
+                    ' Each listed name is compared with the file name part of column 0 in every
                     ' row of Updates.csv, which is read again for each name. Matches are written
                     ' as "file;parameter;culture;OS folder" in list order.
-                    If Path.GetFileName(currentRow(6)) = Datei Then
+                    If Path.GetFileName(currentRow(0)) = Datei Then
                         'Datei in die Sequenzdatei eintragen
                         Textdatei_updates.WriteLine(currentRow(0) & ";" & currentRow(1) & ";" & currentRow(3) & ";" & currentRow(2))
                     End If

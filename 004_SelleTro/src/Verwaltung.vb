@@ -43,21 +43,20 @@ Public Class Verwaltung
         ' ************************************************************************************
         Try
 
-            ' Any failure opening the key or reading Ziel is swallowed by the empty Catch.
-            ' UpdateFile and SourceDirectory then stay unset for the reading below.
+            ' Any failure opening the key or reading Ziel means there is no list, so the file
+            ' counts as not found.
             oReg = Registry.LocalMachine.OpenSubKey(Key)
             Lfd = oReg.GetValue("Ziel")
+            oReg.Close()
 
             UpdateFile = Path.Combine(Lfd, "Exclude_KB.txt")
-            ' The list lies inside Ziel, but the .msp and .msi partners are looked up in its
-            ' parent. For example, Ziel "C:\BELSATEC\Updates" gives list
-            ' "C:\BELSATEC\Updates\Exclude_KB.txt" and partner folder "C:\BELSATEC". With a trailing
-            ' backslash, "C:\BELSATEC\Updates\" gives "C:\BELSATEC\Updates" as partner folder instead.
-            SourceDirectory = Path.GetDirectoryName(Lfd)
+            ' The list lies inside Ziel, and the .msp and .msi partners are looked up in the
+            ' source folder Quelle.
+            SourceDirectory = sQuelle
 
 
         Catch
-
+            Return False
         End Try
 
         ' *************************************************************************************
@@ -87,7 +86,7 @@ Public Class Verwaltung
 
                         ' **********************************************************************************************
                         ' Hier soll auch Bücksichtigung finden, ob eine Cab-Datei ihre Ursprungs-Exe (msp und msi) mit dabei hat
-                        If InStr(LCase(sDatei), "windows", CompareMethod.Text) = 0 And Path.GetExtension(sDatei) = ".cab" Then
+                        If InStr(LCase(sDatei), "windows", CompareMethod.Text) = 0 And LCase(Path.GetExtension(sDatei)) = ".cab" Then
 
                             ' .msp-Datei im Verzeichnis vorhanden
                             If File.Exists(Path.Combine(SourceDirectory, Path.GetFileNameWithoutExtension(sDatei) & ".msp")) = False Then

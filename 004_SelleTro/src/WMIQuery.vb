@@ -62,7 +62,7 @@ Public Class WMIQuery
     End Function
     ''' <summary>
     ''' Returns the text after "=" in the dependent path of the first match, e.g. "\"C:\"" with its
-    ''' quotes. The match is by substring, so "Disk #1" also matches "Disk #10".
+    ''' quotes. The match is "Disk #" with the number and its comma, so disk 1 does not match "Disk #10".
     ''' </summary>
     Public Function PrüfungDisknummerWMI(ByVal DiskNummer As Byte) As String
         Dim Query As String
@@ -73,7 +73,7 @@ Public Class WMIQuery
         Try
             Dim Untersuchung As New ManagementObjectSearcher(sSearchString)
             For Each Ermittlung As ManagementObject In Untersuchung.Get
-                If InStr(Ermittlung("antecedent").ToString, "Disk #" & Nummer, CompareMethod.Text) > 0 Then
+                If InStr(Ermittlung("antecedent").ToString, "Disk #" & Nummer & ",", CompareMethod.Text) > 0 Then
                     Query = Ermittlung("dependent")
                     NurNummer = Split(Query, "=")
                     Return NurNummer(1)

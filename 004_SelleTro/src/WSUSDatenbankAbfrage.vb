@@ -34,19 +34,19 @@ Public Class WSUSDatenbankAbfrage
         Dim regWSUS As RegistryKey
 
         Dim WSUSContentOrdner, WSUSSQLServer, WSUSSQLDatenbank As String
-        ' Infos.txt is overwritten on each call, while Auflistung_WSUS.txt is appended to. When
-        ' Updates_pro_Computer calls this once per update, Infos.txt ends up with only the last
-        ' update's lines and Auflistung_WSUS.txt with all of them.
-        Dim testdatei As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Infos.txt", False, System.Text.Encoding.UTF8)
-        Dim outDateien As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
-        ' The writers, the TEMP lookup and the registry reads all run before the Try. A missing
-        ' TEMP variable or Setup key therefore throws to the caller instead of showing a message
-        ' box.
+        ' The registry reads, then the TEMP lookup and the writers all run before the Try. A
+        ' missing Setup key or TEMP variable therefore throws to the caller instead of showing a
+        ' message box, and a missing Setup key throws before any writer is open.
         regWSUS = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Update Services\Server\Setup\")
 
         WSUSContentOrdner = regWSUS.GetValue("ContentDir")
         WSUSSQLServer = regWSUS.GetValue("SqlServerName")
         WSUSSQLDatenbank = regWSUS.GetValue("SqlDatabaseName")
+        ' Infos.txt is overwritten on each call, while Auflistung_WSUS.txt is appended to. When
+        ' Updates_pro_Computer calls this once per update, Infos.txt ends up with only the last
+        ' update's lines and Auflistung_WSUS.txt with all of them.
+        Dim testdatei As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Infos.txt", False, System.Text.Encoding.UTF8)
+        Dim outDateien As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
 
         ' If the internal version string starts with "6" or "10", the code connects to the Windows
         ' Internal Database over its named pipe. Any other version uses OLE DB with the server and
@@ -103,10 +103,10 @@ Public Class WSUSDatenbankAbfrage
                 SQLData4.Close()
                 objCmd4 = Nothing
                 SQLData4 = Nothing
-                ' Array.Sort compares the IDs as text and puts the unused Nothing slots first, so
-                ' the last slot holds the largest ID in text order. If no row matched, every slot
+                ' The IDs are sorted by their number, and the unused Nothing slots count as 0 and
+                ' come first, so the last slot holds the largest ID. If no row matched, every slot
                 ' is Nothing and the bundle query compares against an empty literal.
-                Array.Sort(revisionsIDOutArray)
+                Array.Sort(revisionsIDOutArray, Function(x, y) Val(x).CompareTo(Val(y)))
 
                 ' Die Revisions-ID mit der höchsten Versionsnummer wählen
                 revisionsIDOut = revisionsIDOutArray(revisionsIDOutArray.Length - 1)
@@ -215,7 +215,7 @@ Public Class WSUSDatenbankAbfrage
                 SQLData4.Close()
                 objCmd4 = Nothing
                 SQLData4 = Nothing
-                Array.Sort(revisionsIDOutArray)
+                Array.Sort(revisionsIDOutArray, Function(x, y) Val(x).CompareTo(Val(y)))
 
                 ' Die Revisions-ID mit der höchsten Versionsnummer wählen
                 revisionsIDOut = revisionsIDOutArray(revisionsIDOutArray.Length - 1)
@@ -305,7 +305,7 @@ Public Class WSUSDatenbankAbfrage
                 SQLData4.Close()
                 objCmd4 = Nothing
                 SQLData4 = Nothing
-                Array.Sort(revisionsIDOutArray)
+                Array.Sort(revisionsIDOutArray, Function(x, y) Val(x).CompareTo(Val(y)))
 
                 ' Die Revisions-ID mit der höchsten Versionsnummer wählen
                 revisionsIDOut = revisionsIDOutArray(revisionsIDOutArray.Length - 1)
@@ -419,12 +419,12 @@ Public Class WSUSDatenbankAbfrage
         Dim regWSUS As RegistryKey
 
         Dim WSUSContentOrdner, WSUSSQLServer, WSUSSQLDatenbank As String
-        Dim asdasdasd As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
         regWSUS = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Update Services\Server\Setup\")
 
         WSUSContentOrdner = regWSUS.GetValue("ContentDir")
         WSUSSQLServer = regWSUS.GetValue("SqlServerName")
         WSUSSQLDatenbank = regWSUS.GetValue("SqlDatabaseName")
+        Dim asdasdasd As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
 
         If Left(BELSATEC.WSUSVersionIntern, 1) = "6" And Left(BELSATEC.WSUSVersionIntern, 1) <> "3" Then
             con2.ConnectionString = "Server=\\.\pipe\Microsoft##WID\tsql\query;Integrated Security=true"
@@ -581,12 +581,12 @@ Public Class WSUSDatenbankAbfrage
         Dim regWSUS As RegistryKey
 
         Dim WSUSContentOrdner, WSUSSQLServer, WSUSSQLDatenbank As String
-        Dim asdasdasd As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WSUS_Dateien.txt", False)
         regWSUS = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Update Services\Server\Setup\")
 
         WSUSContentOrdner = regWSUS.GetValue("ContentDir")
         WSUSSQLServer = regWSUS.GetValue("SqlServerName")
         WSUSSQLDatenbank = regWSUS.GetValue("SqlDatabaseName")
+        Dim asdasdasd As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WSUS_Dateien.txt", False)
 
         If Left(BELSATEC.WSUSVersionIntern, 1) = "6" And Left(BELSATEC.WSUSVersionIntern, 1) <> "3" Then
             con2.ConnectionString = "Server=\\.\pipe\Microsoft##WID\tsql\query;Integrated Security=true"
@@ -734,11 +734,12 @@ Public Class WSUSDatenbankAbfrage
             WSUS_Server = AdminProxy.GetUpdateServer()
             Updates = WSUS_Server.SearchUpdates(GesuchteID)
 
-            ' Zusammenfassung is replaced on each pass, and any exception from the connection or
-            ' the search is discarded.
+            ' Zusammenfassung is replaced on each pass. The result is True once the search has
+            ' run; an exception from the connection or the search gives False.
             For Each Update_Objekt As IUpdate In Updates
                 Zusammenfassung = Update_Objekt.GetSummaryPerComputerTargetGroup
             Next
+            KB_zu_UpdateID = True
         Catch ex As Exception
 
         Finally

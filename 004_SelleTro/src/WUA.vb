@@ -49,6 +49,7 @@ Public Class WUA
             ' Zielverzeichnis
             Registry = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(key)
             Zielverzeichnis = Registry.GetValue("Ziel")
+            Registry.Close()
             DateiExclude = Path.Combine(Zielverzeichnis, "Exclude.txt")
         Catch
         End Try
@@ -105,6 +106,7 @@ Public Class WUA
             ' Zielverzeichnis
             Registry = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(key)
             Zielverzeichnis = Registry.GetValue("Ziel")
+            Registry.Close()
             DateiUpdatesCSV = Path.Combine(Zielverzeichnis, "Updates.csv")
         Catch
         End Try
@@ -149,6 +151,7 @@ Public Class WUA
             ' Zielverzeichnis
             Registry = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(key)
             Zielverzeichnis = Registry.GetValue("Ziel")
+            Registry.Close()
             DateiUpdatesCSV = Path.Combine(Zielverzeichnis, "Updates.csv")
         Catch
         End Try

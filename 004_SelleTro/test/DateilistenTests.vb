@@ -17,17 +17,21 @@ Public Class DateilistenTests
         Assert.True(Liste.AusgeschlosseneDateien("setup.EXE"))
         Assert.False(Liste.AusgeschlosseneDateien("x-KB123.exe"))
 
-        Assert.True(KBAusgeschlossen("Windows-KB45678-x64.msu"))
+        Assert.True(KBAusgeschlossen("Windows-KB4567-x64.msu"))
         Assert.False(KBAusgeschlossen("windows-kb999-x64.msu"))
 
-        ' A listed office cab counts only with its .msp and .msi beside it.
+        ' A listed office cab counts only with its .msp and .msi in the source folder.
         Dim Verwaltung As New Verwaltung
-        Assert.True(Verwaltung.NichtAnzuzeigendeDateien("windows6.1-kb2-x64.cab", Ziel))
-        Assert.False(Verwaltung.NichtAnzuzeigendeDateien("office-kb1.cab", Ziel))
-        File.WriteAllText(Ziel & "office-kb1.msp", "")
-        File.WriteAllText(Ziel & "office-kb1.msi", "")
-        Assert.True(Verwaltung.NichtAnzuzeigendeDateien("office-kb1.cab", Ziel))
-        Assert.False(Verwaltung.NichtAnzuzeigendeDateien("tool.exe", Ziel))
+        Dim Quelle As String = NeuerOrdner("quelle")
+        Assert.True(Verwaltung.NichtAnzuzeigendeDateien("windows6.1-kb2-x64.cab", Quelle))
+        Assert.False(Verwaltung.NichtAnzuzeigendeDateien("office-kb1.cab", Quelle))
+        File.WriteAllText(Path.Combine(Quelle, "office-kb1.msp"), "")
+        File.WriteAllText(Path.Combine(Quelle, "office-kb1.msi"), "")
+        Assert.True(Verwaltung.NichtAnzuzeigendeDateien("office-kb1.cab", Quelle))
+        Assert.False(Verwaltung.NichtAnzuzeigendeDateien("tool.exe", Quelle))
+        ' Without the value Ziel there is no list: no file is found.
+        Vorbereiten()
+        Assert.False(Verwaltung.NichtAnzuzeigendeDateien("office-kb1.cab", Quelle))
     End Sub
 
     <Fact>

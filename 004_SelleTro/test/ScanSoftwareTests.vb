@@ -71,8 +71,8 @@ Public Class ScanSoftwareTests
 
         Assert.Equal(3, Scan(KatalogKopie(), Ziel, {}, {}).Count)
         Assert.Equal({"WINDOWS10.0-KB5034441-X64_3E2B81F0.CAB;win1064"}, File.ReadAllLines(Ziel & "Updates.csv"))
-        ' A scan file that cannot be registered ends the scan quietly, without rows.
-        Assert.Empty(Scan(Ziel & "fehlt.cab", Ziel, {}, {}))
+        ' A scan file that cannot be registered ends the scan before the search, and the caller learns it.
+        Assert.ThrowsAny(Of Exception)(Function() Scan(Ziel & "fehlt.cab", Ziel, {}, {}))
     End Sub
 
 End Class

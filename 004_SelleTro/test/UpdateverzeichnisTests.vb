@@ -32,13 +32,14 @@ Public Class UpdateverzeichnisTests
         Dim Programm As String = Updateordner()
         Dim Temp As String = Vorbereiten("Ziel", Ziel, "Installationspfad", Programm)
         File.WriteAllLines(Programm & "ExcludeKill.txt", {"eigen.exe"})
-        File.WriteAllLines(Path.Combine(Temp, "Infos.txt"), {"id;1;l;t;d;http://download.example/office-kb1.cab;Nein"})
-        For Each Name As String In {"eigen.exe", "office-kb1.cab", "office-kb1.msp", "office-kb1.msi", "alt.exe", "windows6.1-kb9-x64.cab"}
+        ' A scanned row, and a row "UpdateID;file name" as DateienErmitteln writes it.
+        File.WriteAllLines(Path.Combine(Temp, "Infos.txt"), {"id;1;l;t;d;http://download.example/office-kb1.cab;Nein", "id2;ndp48.exe"})
+        For Each Name As String In {"eigen.exe", "office-kb1.cab", "office-kb1.msp", "office-kb1.msi", "alt.exe", "windows6.1-kb9-x64.cab", "ndp48.exe"}
             File.WriteAllText(Ziel & Name, "")
         Next
 
         Assert.Equal(2, VeralteteDateienLöschen())
-        Assert.Equal({"eigen.exe", "office-kb1.cab", "office-kb1.msi", "office-kb1.msp"},
+        Assert.Equal({"eigen.exe", "ndp48.exe", "office-kb1.cab", "office-kb1.msi", "office-kb1.msp"},
                      Directory.GetFiles(Ziel).Select(Function(Datei) Path.GetFileName(Datei)).OrderBy(Function(Name) Name, StringComparer.Ordinal))
     End Sub
 
