@@ -810,8 +810,6 @@ Public Module SelleTro
 
 
         Catch ex As Exception
-            ' Without a search result the session or the search failed, and that goes on to the
-            ' caller; a failure after the search ends the scan with the rows collected so far.
             If SearchResult Is Nothing Then Throw
         Finally
 
