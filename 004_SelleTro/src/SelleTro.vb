@@ -2680,7 +2680,7 @@ Public Module SelleTro
     Public Function WUA_Einstellungen(WuaSonderfall As Byte, NoAutoUpdate As Byte, AuOptions As Byte, ScheduledInstallday As Byte, ScheduledInstalltime As Byte, RebootRelaunchtimeout As Byte, RebootRelaunchtimeoutEnabled As Byte, DeferUpgrade As Boolean, WUADefaultEinstellungen As Boolean)
 
         Dim key As RegistryKey
-        Dim DeferUpgrade2 As Byte
+        Dim DeferUpgrade2 As Byte = If(DeferUpgrade, 1, 0)
         Dim Lizenzierung As Byte
         Dim WuaSonderfall2 As Byte = WuaSonderfall
         Dim WUADefaultEinstellungen2 As Boolean = WUADefaultEinstellungen
