@@ -3576,9 +3576,8 @@ Partial Public Module TranslationNET6
             End Select
         Catch ex As Exception
             ' The exception message is returned as the result. It comes from the runtime, not from
-            ' this catalogue, so it may not be in German. Message is already a String; ToString
-            ' returns the same text.
-            Return ex.Message.ToString()
+            ' this catalogue, so it may not be in German.
+            Return ex.Message
         End Try
         ' Reached when no Case matches: negative numbers, numbers above 1766, and the gaps 761 to
         ' 770 and 1450 to 1549. The text is the same as Case 0.

@@ -36,11 +36,7 @@ Partial Public Module TranslationNET6
                 Case 8
                     Return "Finish"
                 Case 9
-                    ' The + operator binds tighter than &, so Chr(13) + Chr(10) is built first as
-                    ' one carriage return plus line feed pair. Both operands are one-character
-                    ' strings, so + joins them here. The returned text therefore holds a real line
-                    ' break, and no literal escape sequence is involved.
-                    Return "Welcome to Get WSUS Content .NET " & Chr(13) + Chr(10) & "update"
+                    Return "Welcome to Get WSUS Content .NET " & vbCrLf & "update"
                 Case 10
                     Return "Portable"
                 Case 11
@@ -51,7 +47,7 @@ Partial Public Module TranslationNET6
                     ' Two carriage return and line feed pairs in a row end the first sentence and
                     ' leave one empty line before the next paragraph. Removing one pair would
                     ' close up that gap.
-                    Return "Update can not update the existing version. " & Chr(13) + Chr(10) & Chr(13) + Chr(10) & "Please uninstall the current version and reinstall the new version using the setup application and use the data of the previous version."
+                    Return "Update can not update the existing version. " & vbCrLf & vbCrLf & "Please uninstall the current version and reinstall the new version using the setup application and use the data of the previous version."
                 Case 14
                     Return "There is no need to update."
                 Case 15
@@ -83,9 +79,9 @@ Partial Public Module TranslationNET6
                 Case 26
                     ' The two line-break pairs give three fixed lines. Text added to one line does
                     ' not reflow into the next.
-                    Return "Setup is about to install Get WSUS Content .NET on your computer " & Chr(13) + Chr(10) & "and will create basic settings for you. You can make any " & Chr(13) + Chr(10) & "changes on the settings later by using the application."
+                    Return "Setup is about to install Get WSUS Content .NET on your computer " & vbCrLf & "and will create basic settings for you. You can make any " & vbCrLf & "changes on the settings later by using the application."
                 Case 27
-                    Return "Windows Server Update Services are running on" & Chr(13) + Chr(10) & "this computer"
+                    Return "Windows Server Update Services are running on" & vbCrLf & "this computer"
                 Case 28
                     Return "I am using the Windows Update Agent"
                 Case 29
@@ -103,11 +99,11 @@ Partial Public Module TranslationNET6
                 Case 34
                     Return "Please select a component"
                 Case 35
-                    Return "Please select the portable part you want to use." & Chr(13) + Chr(10) & "You can use the application with all " & Chr(13) + Chr(10) & "settings on different computers."
+                    Return "Please select the portable part you want to use." & vbCrLf & "You can use the application with all " & vbCrLf & "settings on different computers."
                 Case 36
-                    Return "I want to use Get WSUS Content .NET for Windows Server " & Chr(13) + Chr(10) & "update services portable"
+                    Return "I want to use Get WSUS Content .NET for Windows Server " & vbCrLf & "update services portable"
                 Case 37
-                    Return "I want to use Get WSUS Content .NET for the " & Chr(13) + Chr(10) & "portable Windows Update Agent"
+                    Return "I want to use Get WSUS Content .NET for the " & vbCrLf & "portable Windows Update Agent"
                 Case 38
                     Return "Back"
                 Case 39
@@ -120,7 +116,7 @@ Partial Public Module TranslationNET6
                 Case 41
                     Return "Specify storage location"
                 Case 42
-                    Return "Please specify the target folder where Get WSUS Content .NET" & Chr(13) + Chr(10) & "should be installed and the folder where all updates should be " & Chr(13) + Chr(10) & "stored."
+                    Return "Please specify the target folder where Get WSUS Content .NET" & vbCrLf & "should be installed and the folder where all updates should be " & vbCrLf & "stored."
                 Case 43
                     Return "Program directory"
                 Case 44
@@ -150,7 +146,7 @@ Partial Public Module TranslationNET6
                 Case 56
                     ' The three carriage return and line feed pairs split this text into four
                     ' fixed lines. Line lengths here are set by hand, not by wrapping.
-                    Return "On the installation of the updates on older target systems and at" & Chr(13) + Chr(10) & "a later point in time, additional components are required. Please" & Chr(13) + Chr(10) & "mark the checkbox if you plan to use any of the target systems " & Chr(13) + Chr(10) & "below and have them installed there."
+                    Return "On the installation of the updates on older target systems and at" & vbCrLf & "a later point in time, additional components are required. Please" & vbCrLf & "mark the checkbox if you plan to use any of the target systems " & vbCrLf & "below and have them installed there."
                 Case 57
                     Return "Windows 2000, Server 2000, Windows XP or Server 2003"
                 Case 58
@@ -158,7 +154,7 @@ Partial Public Module TranslationNET6
                 Case 59
                     Return "Downloading additional components"
                 Case 60
-                    Return "The files required for the execution of the application will" & Chr(13) + Chr(10) & "be downloaded. Please specify a proxy server if you are using" & Chr(13) + Chr(10) & "one to access the internet."
+                    Return "The files required for the execution of the application will" & vbCrLf & "be downloaded. Please specify a proxy server if you are using" & vbCrLf & "one to access the internet."
                 Case 61
                     Return "I am using a proxy server"
                 Case 62
@@ -170,7 +166,7 @@ Partial Public Module TranslationNET6
                 Case 65
                     Return "Thank you!"
                 Case 66
-                    Return "Setup has collected all the necessary information in order" & Chr(13) + Chr(10) & "to be able to install the application according to" & Chr(13) + Chr(10) & "your requirements."
+                    Return "Setup has collected all the necessary information in order" & vbCrLf & "to be able to install the application according to" & vbCrLf & "your requirements."
                 Case 67
                     Return "Mode"
                 Case 68
@@ -182,11 +178,11 @@ Partial Public Module TranslationNET6
                 Case 71
                     ' The three line-break pairs give four fixed lines, split in the middle of the
                     ' sentence.
-                    Return "With a single click, your computer will be fully and " & Chr(13) + Chr(10) & "automatically analyzed. Updates will be downloaded," & Chr(13) + Chr(10) & "recorded, saved on a USB mass storage device and " & Chr(13) + Chr(10) & "finally a link will be created on your desktop."
+                    Return "With a single click, your computer will be fully and " & vbCrLf & "automatically analyzed. Updates will be downloaded," & vbCrLf & "recorded, saved on a USB mass storage device and " & vbCrLf & "finally a link will be created on your desktop."
                 Case 72
                     Return "I want the Expert Mode"
                 Case 73
-                    Return "You must carry out all the above steps manually and you " & Chr(13) + Chr(10) & "are in total control."
+                    Return "You must carry out all the above steps manually and you " & vbCrLf & "are in total control."
                 Case 74
                     Return "Products selection"
                 Case 75
@@ -198,7 +194,7 @@ Partial Public Module TranslationNET6
                 Case 78
                     Return "Summary"
                 Case 79
-                    Return "Below, you will see the settings you have chosen. " & Chr(13) + Chr(10) & "You can change the update folder in the general options. " & Chr(13) + Chr(10) & "Setup will now create the directories and start the " & Chr(13) + Chr(10) & "program or restart your computer."
+                    Return "Below, you will see the settings you have chosen. " & vbCrLf & "You can change the update folder in the general options. " & vbCrLf & "Setup will now create the directories and start the " & vbCrLf & "program or restart your computer."
                 Case 80
                     Return "Update folder:"
                 Case 81
@@ -253,7 +249,7 @@ Partial Public Module TranslationNET6
                 Case 103
                     Return "Please select one of the options"
                 Case 104
-                    Return "These choices allow you to manage your personal" & Chr(13) + Chr(10) & "update archive and select updates for later" & Chr(13) + Chr(10) & "installation."
+                    Return "These choices allow you to manage your personal" & vbCrLf & "update archive and select updates for later" & vbCrLf & "installation."
                 Case 105
                     Return "Manage archives"
                 Case 106
@@ -347,7 +343,7 @@ Partial Public Module TranslationNET6
                 Case 148
                     Return "Create report for computer"
                 Case 149
-                    Return "You can create a report for this computer or" & Chr(13) + Chr(10) & "for another computer in the network."
+                    Return "You can create a report for this computer or" & vbCrLf & "for another computer in the network."
                 Case 150
                     Return "Create report for this computer"
                 Case 151
@@ -399,9 +395,9 @@ Partial Public Module TranslationNET6
                 Case 174
                     Return "Please select your options"
                 Case 175
-                    Return "They are valid for the complete application " & Chr(13) + Chr(10) & "and can only be changed by the administrator."
+                    Return "They are valid for the complete application " & vbCrLf & "and can only be changed by the administrator."
                 Case 176
-                    Return "You can make common and particular settings and " & Chr(13) + Chr(10) & "carry out common tasks. You can find " & Chr(13) + Chr(10) & "them in the respective tabs."
+                    Return "You can make common and particular settings and " & vbCrLf & "carry out common tasks. You can find " & vbCrLf & "them in the respective tabs."
                 Case 177
                     Return "General"
                 Case 178
@@ -453,13 +449,13 @@ Partial Public Module TranslationNET6
                 Case 201
                     Return "Languages available"
                 Case 202
-                    Return "This list holds all available languages. " & Chr(13) + Chr(10) & "Please select the languages of your " & Chr(13) + Chr(10) & "choice and click 'Add' afterwards."
+                    Return "This list holds all available languages. " & vbCrLf & "Please select the languages of your " & vbCrLf & "choice and click 'Add' afterwards."
                 Case 203
                     Return "Add"
                 Case 204
                     Return "Selected and related languages"
                 Case 205
-                    Return "Here you will find the languages you" & Chr(13) + Chr(10) & "have selected until now. They will be" & Chr(13) + Chr(10) & "evaluated by Get WSUS Content .NET" & Chr(13) + Chr(10) & "for the different dialogs on language" & Chr(13) + Chr(10) & "dependent products."
+                    Return "Here you will find the languages you" & vbCrLf & "have selected until now. They will be" & vbCrLf & "evaluated by Get WSUS Content .NET" & vbCrLf & "for the different dialogs on language" & vbCrLf & "dependent products."
                 Case 206
                     Return "Remove"
                 Case 207
@@ -519,7 +515,7 @@ Partial Public Module TranslationNET6
                 Case 234
                     Return "Select missing updates"
                 Case 235
-                    Return "Please specify for which computer you want to select the" & Chr(13) + Chr(10) & "missing updates. You can choose between this computer " & Chr(13) + Chr(10) & "and a network computer."
+                    Return "Please specify for which computer you want to select the" & vbCrLf & "missing updates. You can choose between this computer " & vbCrLf & "and a network computer."
                 Case 236
                     Return "Missing updates on this computer"
                 Case 237
@@ -539,7 +535,7 @@ Partial Public Module TranslationNET6
                 Case 244
                     Return "Please select a product category"
                 Case 245
-                    Return "Some Microsoft products allow you to integrate the updates " & Chr(13) + Chr(10) & "into the Product DVD. As a result the updates are already " & Chr(13) + Chr(10) & "available after the first product installation."
+                    Return "Some Microsoft products allow you to integrate the updates " & vbCrLf & "into the Product DVD. As a result the updates are already " & vbCrLf & "available after the first product installation."
                 Case 246
                     Return "Windows"
                 Case 247
@@ -625,7 +621,7 @@ Partial Public Module TranslationNET6
                 Case 287
                     Return "Please enter a computer name"
                 Case 288
-                    Return "Please specify a computer that will be analyzed with " & Chr(13) + Chr(10) & "the Windows Update Agent. The updates can then be" & Chr(13) + Chr(10) & "downloaded."
+                    Return "Please specify a computer that will be analyzed with " & vbCrLf & "the Windows Update Agent. The updates can then be" & vbCrLf & "downloaded."
                 Case 289
                     Return "Name:"
                 Case 290
@@ -635,7 +631,7 @@ Partial Public Module TranslationNET6
                 Case 292
                     Return "Please specify a computer name"
                 Case 293
-                    Return "The information below will be collected and shown " & Chr(13) + Chr(10) & "for the selected computer."
+                    Return "The information below will be collected and shown " & vbCrLf & "for the selected computer."
                 Case 294
                     Return "Computer:"
                 Case 295
@@ -653,7 +649,7 @@ Partial Public Module TranslationNET6
                 Case 301
                     Return "Copy Product DVD"
                 Case 302
-                    Return "The Product DVD is the installation media with which the software will be " & Chr(13) + Chr(10) & "installed. Data already available in the target folder will be overwritten " & Chr(13) + Chr(10) & "during data transfer."
+                    Return "The Product DVD is the installation media with which the software will be " & vbCrLf & "installed. Data already available in the target folder will be overwritten " & vbCrLf & "during data transfer."
                 Case 303
                     Return "Procedure in progress, please wait..."
                 Case 304
@@ -697,7 +693,7 @@ Partial Public Module TranslationNET6
                 Case 323
                     Return "Show update information"
                 Case 324
-                    Return "Please select a KB-Number. " & Chr(13) + Chr(10) & "The appropriate information will be shown."
+                    Return "Please select a KB-Number. " & vbCrLf & "The appropriate information will be shown."
                 Case 325
                     Return "KB-Number:"
                 Case 326
@@ -733,7 +729,7 @@ Partial Public Module TranslationNET6
                 Case 341
                     Return "Please select one of the options"
                 Case 342
-                    Return "You can download updates for different computers " & Chr(13) + Chr(10) & "and create a report."
+                    Return "You can download updates for different computers " & vbCrLf & "and create a report."
                 Case 343
                     Return "Download updates for this computer"
                 Case 344
@@ -782,7 +778,7 @@ Partial Public Module TranslationNET6
                     ' The same welcome line is at 25 and 365. The three indices are independent.
                     Return "Welcome to Get WSUS Content .NET"
                 Case 366
-                    Return "Please select one of the tasks on the left side. By using the buttons 'Next' and 'Back' " & Chr(13) + Chr(10) & "in the lower section you can move within the tasks."
+                    Return "Please select one of the tasks on the left side. By using the buttons 'Next' and 'Back' " & vbCrLf & "in the lower section you can move within the tasks."
                 Case 367
                     Return "Search for updates"
                 Case 368
@@ -804,7 +800,7 @@ Partial Public Module TranslationNET6
                 Case 376
                     Return "Please select one of the options"
                 Case 377
-                    Return "You can copy updates based on various criteria from the " & Chr(13) + Chr(10) & "WSUS-Server and select updates for installation later."
+                    Return "You can copy updates based on various criteria from the " & vbCrLf & "WSUS-Server and select updates for installation later."
                 Case 378
                     Return "Query KB-Numbers"
                 Case 379
@@ -1038,7 +1034,7 @@ Partial Public Module TranslationNET6
                     ' line feed pair starts a new line, and a doubled pair leaves an empty line
                     ' between paragraphs. The bullet character is non-ASCII and depends on the
                     ' file encoding.
-                    Return "Copyrights and credits:" & Chr(13) + Chr(10) & Chr(13) + Chr(10) & "Get WSUS Content .NET analyzes Windows machines for Microsoft updates and installs them. In addition it can also install " & Chr(13) + Chr(10) & "updates from third-party vendors and sources." & Chr(13) + Chr(10) & Chr(13) + Chr(10) & "• WSUS SQL query: Sam Porter" & Chr(13) + Chr(10) & "• Includes File Downloader. By courtesy of Lee Harmon, http://www.downloader.example" & Chr(13) + Chr(10) & "• Icons by courtesy of http://www.vistaicons.com/" & Chr(13) + Chr(10) & "• Uses DotNetZip Library http://dotnetzip.codeplex.com/" & Chr(13) + Chr(10) & Chr(13) + Chr(10) & "Special thanks go to Alex Morgan for all the valuable tips, assistance and for his Device Remover that was very handy on WMI " & Chr(13) + Chr(10) & "queries. https://social.example/DeviceRemover/" & Chr(13) + Chr(10) & Chr(13) + Chr(10) & "TranslationNET6: Alex Morgan and Chris Tanner"
+                    Return "Copyrights and credits:" & vbCrLf & vbCrLf & "Get WSUS Content .NET analyzes Windows machines for Microsoft updates and installs them. In addition it can also install " & vbCrLf & "updates from third-party vendors and sources." & vbCrLf & vbCrLf & "• WSUS SQL query: Sam Porter" & vbCrLf & "• Includes File Downloader. By courtesy of Lee Harmon, http://www.downloader.example" & vbCrLf & "• Icons by courtesy of http://www.vistaicons.com/" & vbCrLf & "• Uses DotNetZip Library http://dotnetzip.codeplex.com/" & vbCrLf & vbCrLf & "Special thanks go to Alex Morgan for all the valuable tips, assistance and for his Device Remover that was very handy on WMI " & vbCrLf & "queries. https://social.example/DeviceRemover/" & vbCrLf & vbCrLf & "TranslationNET6: Alex Morgan and Chris Tanner"
                 Case 486
                     Return "The changes will be saved."
                 Case 487
@@ -1121,7 +1117,7 @@ Partial Public Module TranslationNET6
                     Return "Loading settings, please wait..."
                 Case 526
                     ' vbCr inserts a lone carriage return with no line feed. This differs from the
-                    ' Chr(13) + Chr(10) pairs used in most other multi-line texts. The two
+                    ' vbCrLf used in most other multi-line texts. The two
                     ' characters together are meant to separate the two sentences.
                     Return "You must be a member of the administrators group in order to use the application." & vbCr & vbCr & "Get WSUS Content .NET will be closed now."
                 Case 527
@@ -1597,7 +1593,7 @@ Partial Public Module TranslationNET6
                 Case 737
                     Return "Welcome to Get WSUS Content .NET"
                 Case 738
-                    Return "This application will remove the following components of" & Chr(13) + Chr(10) & "Get WSUS Content .NET from your computer:"
+                    Return "This application will remove the following components of" & vbCrLf & "Get WSUS Content .NET from your computer:"
                 Case 739
                     Return "Program directory "
                 Case 740
@@ -1615,7 +1611,7 @@ Partial Public Module TranslationNET6
                 Case 746
                     ' The doubled line-break pair leaves an empty line between the notice and the
                     ' question.
-                    Return "The computer must be restarted in order to complete the deinstallation process." & Chr(13) + Chr(10) & Chr(13) + Chr(10) & "Would you like to restart the computer now? You can restart the computer later if you want."
+                    Return "The computer must be restarted in order to complete the deinstallation process." & vbCrLf & vbCrLf & "Would you like to restart the computer now? You can restart the computer later if you want."
                 Case 747
                     Return "Download finished. File: "
                 Case 748
@@ -1726,7 +1722,7 @@ Partial Public Module TranslationNET6
                 Case 808
                     ' The doubled line-break pair leaves an empty line before the closing
                     ' question.
-                    Return "While Get WSUS Content .NET is installing, it will automatically log onto the given user after restarting the system. The password will be saved in plaintext." & Chr(13) + Chr(10) & Chr(13) + Chr(10) & "Are you sure that you want to proceed?"
+                    Return "While Get WSUS Content .NET is installing, it will automatically log onto the given user after restarting the system. The password will be saved in plaintext." & vbCrLf & vbCrLf & "Are you sure that you want to proceed?"
                 Case 809
                     Return "The directory "
                 Case 810
@@ -3490,8 +3486,8 @@ Partial Public Module TranslationNET6
         Catch ex As Exception
             ' Any exception raised inside the Try ends up here, and its message is returned as if
             ' it were interface text. The caller therefore gets a string from this function and
-            ' never an exception. ToString on a String gives back the same text.
-            Return ex.Message.ToString
+            ' never an exception.
+            Return ex.Message
         End Try
 
         ' This is reached when no Case matches, so every index without its own Case gets "Not

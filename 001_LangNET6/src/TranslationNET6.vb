@@ -20,14 +20,13 @@ Partial Public Module TranslationNET6
   Function GetText(ThreeLetterWindowsLanguageName As String, Index As Integer) As String
 
     Dim LNG As String = ThreeLetterWindowsLanguageName.ToUpper
-    Dim IDX As String = Index
     Select Case LNG
 
       Case "DEU"
-        Return DEU(IDX)
+        Return DEU(Index)
 
       Case "ENU"
-        Return ENU(IDX)
+        Return ENU(Index)
 
       Case Else
         Return "Fehler"
@@ -37,27 +36,26 @@ Partial Public Module TranslationNET6
 
   Function GetText2(Index As Integer) As String
     Dim Token As String()
-    Dim b As String
+    Dim GUI As String
     Try
       ' Any failure here, including a missing key or value, falls back to English.
-      Dim a As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Solvaren\BELSATEC.NET")
-      b = a.GetValue("GUI")
+      Dim Schlüssel As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Solvaren\BELSATEC.NET")
+      GUI = Schlüssel.GetValue("GUI")
       ' Only the text before the first semicolon selects the language.
-      Token = Split(b.ToUpper, ";")
+      Token = Split(GUI.ToUpper, ";")
     Catch ex As Exception
-      b = "ENU"
-      Token = New String() {b}
+      GUI = "ENU"
+      Token = New String() {GUI}
     End Try
 
-    Dim LNG As String = Token(0).ToString()
-    Dim IDX As String = Index
+    Dim LNG As String = Token(0)
     Select Case LNG
 
       Case "DEU"
-        Return DEU(IDX)
+        Return DEU(Index)
 
       Case "ENU"
-        Return ENU(IDX)
+        Return ENU(Index)
 
       ' Unknown codes get this fixed text, not English.
       Case Else
