@@ -28,8 +28,8 @@ Public Class frmSetup
 
             For Each cultureInfo In Globalization.CultureInfo.GetCultures(System.Globalization.CultureTypes.AllCultures)
 
-                If sprachkennung.ToString = cultureInfo.LCID.ToString Then
-                    cmbSprache.Items.Add(cultureInfo.DisplayName.ToString)
+                If sprachkennung = cultureInfo.LCID.ToString Then
+                    cmbSprache.Items.Add(cultureInfo.DisplayName)
 
                 End If
 
@@ -67,7 +67,7 @@ Public Class frmSetup
 
         For Each cultureInfo In Globalization.CultureInfo.GetCultures(System.Globalization.CultureTypes.AllCultures)
 
-            If cmbSprache.Text = cultureInfo.DisplayName.ToString Then
+            If cmbSprache.Text = cultureInfo.DisplayName Then
 
                 If cultureInfo.LCID = 1031 Then
                     lblSprache.Text = "Sprache:"
@@ -110,13 +110,9 @@ Public Class frmSetup
         ordnerdialog.ShowDialog()
         
 
-        If ordnerdialog.SelectedPath.ToString = "" Then
-
-        End If
-
         ' An empty SelectedPath leaves the box unchanged.
-        If ordnerdialog.SelectedPath.ToString <> "" Then
-            txtProgrammverzeichnis.Text = ordnerdialog.SelectedPath.ToString
+        If ordnerdialog.SelectedPath <> "" Then
+            txtProgrammverzeichnis.Text = ordnerdialog.SelectedPath
 
         End If
 
@@ -142,12 +138,8 @@ Public Class frmSetup
 
         ordnerdialog.ShowDialog()
 
-        If ordnerdialog.SelectedPath.ToString = "" Then
-
-        End If
-
-        If ordnerdialog.SelectedPath.ToString <> "" Then
-            txtUpdateverzeichnis.Text = ordnerdialog.SelectedPath.ToString
+        If ordnerdialog.SelectedPath <> "" Then
+            txtUpdateverzeichnis.Text = ordnerdialog.SelectedPath
 
         End If
 
@@ -164,7 +156,7 @@ Public Class frmSetup
             ' The message text comes from the combo's culture, and only 1031 and 1033 set it.
             For Each cultureInfo In Globalization.CultureInfo.GetCultures(System.Globalization.CultureTypes.AllCultures)
 
-                If cmbSprache.Text = cultureInfo.DisplayName.ToString Then
+                If cmbSprache.Text = cultureInfo.DisplayName Then
 
                     If cultureInfo.LCID = 1031 Then
                         prüfungprogrammverzeichnis = "Aus technischen Gründen kann nicht das gleiche Programmverzeichnis verwendet werden. Bitte wählen Sie ein anderes Verzeichnis."
@@ -185,7 +177,7 @@ Public Class frmSetup
 
             ' Builds one line such as "C:\BELSATEC,C:\BELSATEC\Updates,ENU;1033,1". Fields are separated by
             ' commas, and the language field uses a semicolon inside it.
-            parameterzeile = New System.Text.StringBuilder("", 0, 0, 0)
+            parameterzeile = New System.Text.StringBuilder
             parameterzeile.Append(txtProgrammverzeichnis.Text)
             parameterzeile.Append(",")
             parameterzeile.Append(txtUpdateverzeichnis.Text)
@@ -231,8 +223,7 @@ Public Class frmSetup
                     startInfo.WindowStyle = ProcessWindowStyle.Normal
                     ' The started process is not awaited. The End below runs whether or not the
                     ' start succeeded; a failed start is shown first.
-                    Dim p As Process = Process.Start(startInfo)
-                    p = Nothing
+                    Process.Start(startInfo)
                     startInfo = Nothing
                 Catch ex As Exception
                     MsgBox(ex.Message, vbCritical + vbSystemModal, "Setup")
