@@ -28,7 +28,6 @@ Public Class MyPrograminitialization
             ' Any failure while setting up the taskbar is swallowed, so the loop below still runs
             ' without taskbar progress.
             Dim taskbar As TaskbarList = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarList)
-            taskbar = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarList)
             If New Version(My.Computer.Info.OSVersion) >= New Version(6, 1) Then
                 'Ab Win7
                 taskbar.HrInit()
@@ -48,7 +47,6 @@ Public Class MyPrograminitialization
                 'Für Win 10 - Großes Update und XP
 
                 Dim taskbar As TaskbarList = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarList)
-                taskbar = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarList)
                 If New Version(My.Computer.Info.OSVersion) >= New Version(6, 1) Then
                     'Ab Win7
                     taskbar.SetProgressValue(CInt(frmBegrüßung.Handle), CType(i, UInt64), CType(100, UInt64))

@@ -7,17 +7,14 @@ Public Class WMIQuery
 
 
     Public Function LokaleWMIAbfrage(ByVal QueryString As String, ByVal GesuchteInformation As String) As String
-        Dim WMIAbfrage As String = QueryString
-        Dim Ergebnis As String = GesuchteInformation
-
         Try
 
             ' Only the first matching object is read; with no match or an error the function
             ' returns Nothing. Searcher, results and object are disposed on leaving.
-            Using WMIObjekt As New ManagementObjectSearcher(WMIAbfrage), Ergebnisse As ManagementObjectCollection = WMIObjekt.Get
+            Using WMIObjekt As New ManagementObjectSearcher(QueryString), Ergebnisse As ManagementObjectCollection = WMIObjekt.Get
                 For Each Objekt As ManagementObject In Ergebnisse
                     Using Objekt
-                        LokaleWMIAbfrage = CStr(Objekt.Item(Ergebnis).ToString)
+                        LokaleWMIAbfrage = Objekt.Item(GesuchteInformation).ToString
                     End Using
                     Exit For
                 Next Objekt
@@ -25,7 +22,7 @@ Public Class WMIQuery
         Catch ex As Exception
             ' Errors are only shown to the user, never rethrown, so callers must handle a Nothing
             ' result.
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, "Information")
+            MsgBox(ex.Message, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, "Information")
         End Try
 
     End Function

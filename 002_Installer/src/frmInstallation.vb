@@ -8,18 +8,17 @@ Public Class frmInstallation
     Dim Sprache As New LangInstaller.TranslationOfflineInstaller
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
-        Dim Antwort As String
+        Dim Antwort As MsgBoxResult
 
-        Antwort = CStr(MsgBox("Möchten Sie die Installation abbrechen?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, "Information"))
+        Antwort = MsgBox("Möchten Sie die Installation abbrechen?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, "Information")
 
-        ' The answer is read as a number: 6 means Yes and starts the cancel, 7 means No and leaves
-        ' the dialog.
-        If CDbl(Antwort) = 6 Then
+        ' Yes starts the cancel, No leaves the dialog.
+        If Antwort = vbYes Then
             Dim AbbruchSub As New Installation
             AbbruchSub.Abbruch()
         End If
 
-        If CDbl(Antwort) = 7 Then
+        If Antwort = vbNo Then
             Exit Sub
         End If
 

@@ -5,8 +5,8 @@ Public Class frmWillkommen
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
             Try
-                Using RegistryEntry3 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
-                    RegistryEntry3.DeleteValue("BELSATEC")
+                Using SchlüsselRun As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
+                    SchlüsselRun.DeleteValue("BELSATEC")
                 End Using
             Catch ex As Exception
 
@@ -55,19 +55,19 @@ Public Class frmWillkommen
             If objekt_Tools.RegLesen("Software\Solvaren\BELSATEC.NET\", "Phase") = "0" Or
                 objekt_Tools.RegLesen("Software\Solvaren\BELSATEC.NET\", "Phase") = Nothing Then
                 Try
-                    Using RegistryEntry3 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
-                        RegistryEntry3.DeleteValue("BELSATEC", False)
+                    Using SchlüsselRun As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
+                        SchlüsselRun.DeleteValue("BELSATEC", False)
                     End Using
-                    Using RegistryEntry4 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
-                        RegistryEntry4.DeleteValue("BELSATEC")
+                    Using SchlüsselRunOnce As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
+                        SchlüsselRunOnce.DeleteValue("BELSATEC")
                     End Using
                 Catch ex As Exception
                     ' If this retry throws as well, the outer catch sets Phase to 0.
-                    Using RegistryEntry2 As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
-                        RegistryEntry2.DeleteValue("BELSATEC")
+                    Using SchlüsselRun As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\")
+                        SchlüsselRun.DeleteValue("BELSATEC")
                     End Using
-                    Using RegistryEntry As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
-                        RegistryEntry.DeleteValue("BELSATEC")
+                    Using SchlüsselRunOnce As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
+                        SchlüsselRunOnce.DeleteValue("BELSATEC")
                     End Using
                 End Try
             End If
@@ -80,18 +80,18 @@ Public Class frmWillkommen
             ' Each line's first comma field is split on ";" into code and LCID, as in "ENU;1033".
             ' The last line wins and is also stored as GUI. A missing file throws and falls back
             ' to ENU below.
-            Using parser As New FileIO.TextFieldParser(My.Application.Info.DirectoryPath.ToString + "\LangUpdate.txt")
+            Using parser As New FileIO.TextFieldParser(My.Application.Info.DirectoryPath + "\LangUpdate.txt")
                 parser.TextFieldType = FileIO.FieldType.Delimited
                 parser.SetDelimiters(",")
-                Dim duration As String()
-                Dim info As String()
+                Dim Felder As String()
+                Dim Sprachangabe As String()
                 While Not parser.EndOfData
-                    duration = parser.ReadFields()
-                    info = Split(duration(0), ";")
-                    objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET", "GUI", info(0) + ";" + info(1))
-                    SpracheDiesesSystem = info(0)
-                    LCIDSprache = info(1)
-                    KürzelSprache = info(0)
+                    Felder = parser.ReadFields()
+                    Sprachangabe = Split(Felder(0), ";")
+                    objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET", "GUI", Sprachangabe(0) + ";" + Sprachangabe(1))
+                    SpracheDiesesSystem = Sprachangabe(0)
+                    LCIDSprache = Sprachangabe(1)
+                    KürzelSprache = Sprachangabe(0)
                 End While
             End Using
             ' An empty file leaves the language empty, so ENU is used.
@@ -102,7 +102,7 @@ Public Class frmWillkommen
             End If
             SpracheDiesesSystemVorher = SpracheDiesesSystem
         Catch ex As Exception
-            objekt_Tools.EventLog(ex.Message.ToString)
+            objekt_Tools.EventLog(ex.Message)
             objekt_Tools.EventLog("Selected language: ENU")
             SpracheDiesesSystem = "ENU"
             LCIDSprache = "1033"
@@ -124,8 +124,8 @@ Public Class frmWillkommen
                     Dim RunOnce_Files As System.IO.FileInfo()
                     RunOnce_Files = Zielordner.GetFiles("BELSATEC_Start_*.bat", System.IO.SearchOption.TopDirectoryOnly)
                     Try
-                        Using RegistryEntry As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
-                            RegistryEntry.DeleteValue("BELSATEC")
+                        Using SchlüsselRunOnce As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce\")
+                            SchlüsselRunOnce.DeleteValue("BELSATEC")
                         End Using
                     Catch ex As Exception
                         ' Exit Try leaves only this inner Try, so the batch files below are still
@@ -142,7 +142,7 @@ Public Class frmWillkommen
                 End Try
             End If
         Catch ex As Exception
-            objekt_Tools.EventLog(ex.Message.ToString)
+            objekt_Tools.EventLog(ex.Message)
         End Try
         ' OpenSubKey returns Nothing for a missing key, and GetValue then throws. The catch writes
         ' Phase 0 in that case.
@@ -166,7 +166,7 @@ Public Class frmWillkommen
                 Dim starter As MyPrograminitialization = New MyPrograminitialization(New frmBegrüßung(), New frmInstallation())
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, "Information")
+            MsgBox(ex.Message, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, "Information")
         End Try
     End Sub
 
@@ -208,8 +208,8 @@ Public Class frmWillkommen
             ' Without admin rights the user is told and the process ends. If IsAdmin throws, the
             ' error is ignored and setup continues.
             If objekt_Tools.IsAdmin = False Then
-                Dim Ausgabe As String = CStr(MsgBox(SpracheGUI.GetText(SpracheDiesesSystem, 10), MsgBoxStyle.OkOnly Or MsgBoxStyle.Information Or
-                                                    MsgBoxStyle.SystemModal, "Information"))
+                MsgBox(SpracheGUI.GetText(SpracheDiesesSystem, 10), MsgBoxStyle.OkOnly Or MsgBoxStyle.Information Or
+                                                    MsgBoxStyle.SystemModal, "Information")
                 End
             End If
         Catch ex As Exception
@@ -217,19 +217,17 @@ Public Class frmWillkommen
         End Try
         Try
             If New Version(My.Computer.Info.OSVersion) >= New Version(6, 1) Then
-                Dim objTbIndex As TaskbarLib.TaskbarList
+                Dim taskbar As TaskbarLib.TaskbarList
                 ' HrInit must succeed before any other TaskbarList call.
-                objTbIndex = CType(Activator.CreateInstance(Runtime.InteropServices.Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarLib.TaskbarList)
-                objTbIndex.HrInit()
-                Dim Hand As IntPtr
+                taskbar = CType(Activator.CreateInstance(Runtime.InteropServices.Marshal.GetTypeFromCLSID(New Guid("56FDF344-FD6D-11D0-958A-006097C9A090"))), TaskbarLib.TaskbarList)
+                taskbar.HrInit()
                 ' Reading Handle creates the window handle of the default frmInstallation instance.
-                Hand = frmInstallation.Handle
-                objTbIndex.SetProgressState(CInt(Hand), TaskbarLib.TBPFLAG.TBPF_NOPROGRESS)
+                taskbar.SetProgressState(CInt(frmInstallation.Handle), TaskbarLib.TBPFLAG.TBPF_NOPROGRESS)
             End If
         Catch ex As Exception
 
         End Try
-        objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET", "PfadInstallation", My.Application.Info.DirectoryPath.ToString)
+        objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET", "PfadInstallation", My.Application.Info.DirectoryPath)
         ' Each showing of this form resets the phase to 0.
         objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET", "Phase", "0")
     End Sub
@@ -239,12 +237,11 @@ Public Class frmWillkommen
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        Dim Ausgabe As String
+        Dim Ausgabe As MsgBoxResult
         Dim objekt_Tools As New Tools
-        Ausgabe = CStr(MsgBox(SpracheGUI.GetText(SpracheDiesesSystem, 111), MsgBoxStyle.YesNo Or MsgBoxStyle.Information Or
-                                                      MsgBoxStyle.SystemModal, "Information"))
-        ' CStr turns the MsgBoxResult into its number text, which CDbl then compares with vbYes.
-        If CDbl(Ausgabe) = vbYes Then
+        Ausgabe = MsgBox(SpracheGUI.GetText(SpracheDiesesSystem, 111), MsgBoxStyle.YesNo Or MsgBoxStyle.Information Or
+                                                      MsgBoxStyle.SystemModal, "Information")
+        If Ausgabe = vbYes Then
             ' Phase 4 is written before Installer2.exe starts. This process then exits.
             objekt_Tools.RegSchreiben("Software\Solvaren\BELSATEC.NET", "Phase", "4")
             IsPassiveInstallation = True
