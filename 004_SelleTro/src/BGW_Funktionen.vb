@@ -40,7 +40,7 @@ Public Module BGW_Funktionen
         Dim sMountverzeichnis As String = MountDir
         Dim bAusnahme As Boolean
 
-        Dim sAusnahme As String = Update
+        Dim sUpdate As String = Update
         Dim ProzedurVerz As String = PfadUpdates
         Dim Aufruf As String
         Dim Integration As ProcessStartInfo
@@ -80,8 +80,8 @@ Public Module BGW_Funktionen
                 ' This is a case-insensitive test for "kb" plus the entry, not followed by a further
                 ' digit. For example, entry "1234567" matches "...\windows10.0-kb1234567-x64.msu",
                 ' while entry "12345" does not.
-                If Text.RegularExpressions.Regex.IsMatch(sAusnahme, "kb" & Text.RegularExpressions.Regex.Escape(currentRow(0)) & "(?!\d)", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
-                    bAusnahme = CBool(True)
+                If Text.RegularExpressions.Regex.IsMatch(sUpdate, "kb" & Text.RegularExpressions.Regex.Escape(currentRow(0)) & "(?!\d)", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+                    bAusnahme = True
                     ' The first hit ends the scan, and the package is left out.
                     Exit While
                 End If
@@ -93,7 +93,7 @@ Public Module BGW_Funktionen
         If Not bAusnahme Then
 
             ' The package path is appended without quotes, so it must not contain spaces.
-            Aufruf = "/image:" & sMountverzeichnis & " /add-package /packagepath:" & sAusnahme
+            Aufruf = "/image:" & sMountverzeichnis & " /add-package /packagepath:" & sUpdate
 
             Integration = New ProcessStartInfo With {.FileName = DISM, .Arguments = Aufruf, .CreateNoWindow = True, .UseShellExecute = True, .WindowStyle = ProcessWindowStyle.Hidden}
             Starten = Process.Start(Integration)

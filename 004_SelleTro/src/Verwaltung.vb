@@ -36,7 +36,7 @@ Public Class Verwaltung
 
         Dim Key As String = "Software\Solvaren\BELSATEC.NET\"
         Dim oReg As RegistryKey
-        Dim Lfd As String
+        Dim Ziel As String
 
         ' ************************************************************************************
         ' Zuweisung von Pfad, Dateiname und Dateisuche ermitteln
@@ -46,10 +46,10 @@ Public Class Verwaltung
             ' Any failure opening the key or reading Ziel means there is no list, so the file
             ' counts as not found.
             oReg = Registry.LocalMachine.OpenSubKey(Key)
-            Lfd = oReg.GetValue("Ziel")
+            Ziel = oReg.GetValue("Ziel")
             oReg.Close()
 
-            UpdateFile = Path.Combine(Lfd, "Exclude_KB.txt")
+            UpdateFile = Path.Combine(Ziel, "Exclude_KB.txt")
             ' The list lies inside Ziel, and the .msp and .msi partners are looked up in the
             ' source folder Quelle.
             SourceDirectory = sQuelle
@@ -145,7 +145,7 @@ Public Class Verwaltung
 
                 For Each suchFormat As String In {"reg", "bat"}
 
-                    If sFormat = suchFormat.ToString Then
+                    If sFormat = suchFormat Then
 
                     End If
 

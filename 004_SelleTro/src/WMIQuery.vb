@@ -10,37 +10,30 @@ Public Class WMIQuery
     ''' when there are no results.
     ''' </summary>
     Public Function RemoteWMIAbfrage(ByVal QueryString As String, ByVal Computer As String, ByVal GesuchteInformation As String) As String
-        Dim Gefunden As String
-        Dim Query As String = QueryString
-        Dim Information As String = GesuchteInformation
-        Dim Reponsecomputer As String = Computer
         Dim options As New ConnectionOptions()
-        options.Username = Reponsecomputer + "\administrator"
+        options.Username = Computer + "\administrator"
         options.Password = Austausch_Modulübergreifend.PasswortFürRemoteWMI
-        Dim Scope As New ManagementScope("\\" + Reponsecomputer + "\root\cimv2", options)
+        Dim Scope As New ManagementScope("\\" + Computer + "\root\cimv2", options)
         Try
             ' A failed connect only shows a message; the query below then fails and yields text
             ' 000.
             Scope.Connect()
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Try
-            Dim Searchstring As New ObjectQuery(Query)
+            Dim Searchstring As New ObjectQuery(QueryString)
             Dim Searcher As New ManagementObjectSearcher(Scope, Searchstring)
             Dim Results As ManagementObjectCollection = Searcher.Get
             For Each Treffer As ManagementObject In Results
                 Try
-                    Gefunden = Treffer(Information).ToString
-                    Return Gefunden
+                    Return Treffer(GesuchteInformation).ToString
                 Catch ex As Exception
-                    Gefunden = SpracheGUI.GetText(SpracheDiesesSystem, 000)
-                    Return Gefunden
+                    Return SpracheGUI.GetText(SpracheDiesesSystem, 000)
                 End Try
             Next
         Catch ex As Exception
-            Gefunden = SpracheGUI.GetText(SpracheDiesesSystem, 000)
-            Return Gefunden
+            Return SpracheGUI.GetText(SpracheDiesesSystem, 000)
         End Try
     End Function
 
@@ -49,12 +42,10 @@ Public Class WMIQuery
     ''' </summary>
     Public Function LokaleWMIAbfrage(ByVal QueryString As String, ByVal GesuchteInformation As String) As String
         Dim Untersuchung As ManagementObject
-        Dim SearchString As String = QueryString
-        Dim Information As String = GesuchteInformation
         Try
-            Dim Searcher As New ManagementObjectSearcher(SearchString)
+            Dim Searcher As New ManagementObjectSearcher(QueryString)
             For Each Untersuchung In Searcher.Get
-                Return Untersuchung(Information).ToString
+                Return Untersuchung(GesuchteInformation).ToString
             Next
         Catch ex As Exception
 
@@ -65,41 +56,38 @@ Public Class WMIQuery
     ''' quotes. The match is "Disk #" with the number and its comma, so disk 1 does not match "Disk #10".
     ''' </summary>
     Public Function PrüfungDisknummerWMI(ByVal DiskNummer As Byte) As String
-        Dim Query As String
+        Dim Abhängig As String
         Dim sSearchString As String = "select * from Win32_LogicalDisktoPartition"
-        Dim NurNummer As String()
-        Dim Nummer As Byte = DiskNummer
+        Dim Teile As String()
 
         Try
             Dim Untersuchung As New ManagementObjectSearcher(sSearchString)
             For Each Ermittlung As ManagementObject In Untersuchung.Get
-                If InStr(Ermittlung("antecedent").ToString, "Disk #" & Nummer & ",", CompareMethod.Text) > 0 Then
-                    Query = Ermittlung("dependent")
-                    NurNummer = Split(Query, "=")
-                    Return NurNummer(1)
+                If InStr(Ermittlung("antecedent").ToString, "Disk #" & DiskNummer & ",", CompareMethod.Text) > 0 Then
+                    Abhängig = Ermittlung("dependent")
+                    Teile = Split(Abhängig, "=")
+                    Return Teile(1)
                 End If
             Next
         Catch ex As Exception
         End Try
     End Function
     Public Function GrößeLaufwerkWMI(ByVal Laufwerk As String) As String
-        Dim String1 As String
-        Dim String2 As String
+        Dim AbfrageBasis As String
+        Dim Abfrage As String
         Dim Laufw As String
-        Dim AktuellMB As String
         ' Escapes backslashes and quotes, adds the colon and wraps in quotes: "c" gives name
         ' ="C:". Passing "C:" would give "C::".
-        Laufw = Chr(34) + Replace(Replace(UCase(Laufwerk), "\", "\\"), Chr(34), "\" + Chr(34)) + Chr(58) + Chr(34)
-        String1 = "select size from Win32_LogicalDisk where name ="
-        String2 = String1 + Laufw
+        Laufw = ControlChars.Quote + Replace(Replace(UCase(Laufwerk), "\", "\\"), ControlChars.Quote, "\" + ControlChars.Quote) + ":" + ControlChars.Quote
+        AbfrageBasis = "select size from Win32_LogicalDisk where name ="
+        Abfrage = AbfrageBasis + Laufw
         'select size,FreeSpace from Win32_LogicalDisk where name = "C:" 
         Try
-            Dim Searcher As New System.Management.ManagementObjectSearcher(String2)
+            Dim Searcher As New System.Management.ManagementObjectSearcher(Abfrage)
             For Each Untersuchung As System.Management.ManagementObject In Searcher.Get()
                 ' Win32_LogicalDisk.Size is in bytes; the first match is returned, Nothing if
                 ' none.
-                AktuellMB = Untersuchung("size")
-                Return AktuellMB
+                Return Untersuchung("size")
             Next
         Catch ex As Exception
 

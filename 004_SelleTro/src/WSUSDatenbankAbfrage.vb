@@ -30,7 +30,7 @@ Public Class WSUSDatenbankAbfrage
         Dim DigestOut(999) As Object
         Dim AlleDigestOutArray(999) As String
         Dim Datei As String
-        Dim i, anz, ZaehlerDaten, AlleDigestAnzahl, AlleDigestGesamtAnz, Zaehler3, Zaehler4 As Integer
+        Dim i, anz, ZaehlerDaten, AlleDigestAnzahl, AlleDigestGesamtAnz, AnzahlDateien As Integer
         Dim regWSUS As RegistryKey
 
         Dim WSUSContentOrdner, WSUSSQLServer, WSUSSQLDatenbank As String
@@ -45,7 +45,7 @@ Public Class WSUSDatenbankAbfrage
         ' Infos.txt is overwritten on each call, while Auflistung_WSUS.txt is appended to. When
         ' Updates_pro_Computer calls this once per update, Infos.txt ends up with only the last
         ' update's lines and Auflistung_WSUS.txt with all of them.
-        Dim testdatei As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Infos.txt", False, System.Text.Encoding.UTF8)
+        Dim outInfos As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Infos.txt", False, System.Text.Encoding.UTF8)
         Dim outDateien As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
 
         ' If the internal version string starts with "6" or "10", the code connects to the Windows
@@ -178,8 +178,7 @@ Public Class WSUSDatenbankAbfrage
                 ' AlleDigestOutArray keeps its 1000 slots, and the extra ones are never read.
                 Array.Resize(EinzelDateiOut, anz)
 
-                Zaehler3 = 0
-                Zaehler4 = 0
+                AnzahlDateien = 0
                 For i = 0 To EinzelDateiOut.GetUpperBound(0)
 
                     ' The content file sits at ContentDir\WsusContent\<last two hex digits>\<full
@@ -189,9 +188,9 @@ Public Class WSUSDatenbankAbfrage
                     ' written.
                     Datei = WSUSContentOrdner + "\" + "WsusContent\" + Right(AlleDigestOutArray(i), 2) + "\" + AlleDigestOutArray(i) + "." + Right(EinzelDateiOut(i), 3)
                     If System.IO.File.Exists(Datei) Then
-                        testdatei.WriteLine(UpdateID.ToString + ";" + EinzelDateiOut(i))
+                        outInfos.WriteLine(UpdateID.ToString + ";" + EinzelDateiOut(i))
                         outDateien.WriteLine(Datei + ";" + EinzelDateiOut(i))
-                        Zaehler3 = Zaehler3 + 1
+                        AnzahlDateien = AnzahlDateien + 1
                     End If
                 Next
 
@@ -273,15 +272,14 @@ Public Class WSUSDatenbankAbfrage
 
                 Array.Resize(EinzelDateiOut, anz)
 
-                Zaehler3 = 0
-                Zaehler4 = 0
+                AnzahlDateien = 0
                 For i = 0 To EinzelDateiOut.GetUpperBound(0)
 
                     Datei = WSUSContentOrdner + "\" + "WsusContent\" + Right(AlleDigestOutArray(i), 2) + "\" + AlleDigestOutArray(i) + "." + Right(EinzelDateiOut(i), 3)
                     If System.IO.File.Exists(Datei) Then
-                        testdatei.WriteLine(UpdateID.ToString + ";" + EinzelDateiOut(i))
+                        outInfos.WriteLine(UpdateID.ToString + ";" + EinzelDateiOut(i))
                         outDateien.WriteLine(Datei + ";" + EinzelDateiOut(i))
-                        Zaehler3 = Zaehler3 + 1
+                        AnzahlDateien = AnzahlDateien + 1
                     End If
                 Next
 
@@ -363,15 +361,14 @@ Public Class WSUSDatenbankAbfrage
 
                 Array.Resize(EinzelDateiOut, anz)
 
-                Zaehler3 = 0
-                Zaehler4 = 0
+                AnzahlDateien = 0
                 For i = 0 To EinzelDateiOut.GetUpperBound(0)
 
                     Datei = WSUSContentOrdner + "\" + "WsusContent\" + Right(AlleDigestOutArray(i), 2) + "\" + AlleDigestOutArray(i) + "." + Right(EinzelDateiOut(i), 3)
                     If System.IO.File.Exists(Datei) Then
-                        testdatei.WriteLine(UpdateID.ToString + ";" + EinzelDateiOut(i))
+                        outInfos.WriteLine(UpdateID.ToString + ";" + EinzelDateiOut(i))
                         outDateien.WriteLine(Datei + ";" + EinzelDateiOut(i))
-                        Zaehler3 = Zaehler3 + 1
+                        AnzahlDateien = AnzahlDateien + 1
                     End If
                 Next
             End If
@@ -391,8 +388,8 @@ Public Class WSUSDatenbankAbfrage
                 con1.Dispose()
                 con1.Close()
             End If
-            testdatei.Dispose()
-            testdatei.Close()
+            outInfos.Dispose()
+            outInfos.Close()
             outDateien.Dispose()
             outDateien.Close()
             EinzelDateiOut = Nothing
@@ -414,7 +411,7 @@ Public Class WSUSDatenbankAbfrage
         Dim DateienOut(1) As String
         Dim DigestOut(1) As Object
         Dim DigestOutArray(1) As String
-        Dim asdasd, WsusContent As String
+        Dim WsusContent As String
         Dim LngInt, AnzahlDateien, lngAllesDigestAnzahl As Long
         Dim regWSUS As RegistryKey
 
@@ -424,7 +421,7 @@ Public Class WSUSDatenbankAbfrage
         WSUSContentOrdner = regWSUS.GetValue("ContentDir")
         WSUSSQLServer = regWSUS.GetValue("SqlServerName")
         WSUSSQLDatenbank = regWSUS.GetValue("SqlDatabaseName")
-        Dim asdasdasd As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
+        Dim outDateien As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
 
         If Left(BELSATEC.WSUSVersionIntern, 1) = "6" And Left(BELSATEC.WSUSVersionIntern, 1) <> "3" Then
             con2.ConnectionString = "Server=\\.\pipe\Microsoft##WID\tsql\query;Integrated Security=true"
@@ -540,13 +537,13 @@ Public Class WSUSDatenbankAbfrage
                 WsusContent = WSUSContentOrdner + "\" + "WsusContent\" + Right(DigestOutArray(LngInt), 2) + "\" + DigestOutArray(LngInt) + "." + Right(DateienOut(LngInt), 3)
 
                 If System.IO.File.Exists(WsusContent) Then
-                    asdasdasd.WriteLine(WsusContent + ";" + DateienOut(LngInt))
+                    outDateien.WriteLine(WsusContent + ";" + DateienOut(LngInt))
                     AnzahlDateien = AnzahlDateien + 1
                 End If
 
             Next
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         Finally
             If Left(BELSATEC.WSUSVersionIntern, 1) = "6" And Left(BELSATEC.WSUSVersionIntern, 1) <> "3" Then
                 con2.Close()
@@ -558,8 +555,8 @@ Public Class WSUSDatenbankAbfrage
             DateienOut = Nothing
             DigestOut = Nothing
             DigestOutArray = Nothing
-            asdasdasd.Dispose()
-            asdasdasd.Close()
+            outDateien.Dispose()
+            outDateien.Close()
         End Try
     End Function
 
@@ -586,7 +583,7 @@ Public Class WSUSDatenbankAbfrage
         WSUSContentOrdner = regWSUS.GetValue("ContentDir")
         WSUSSQLServer = regWSUS.GetValue("SqlServerName")
         WSUSSQLDatenbank = regWSUS.GetValue("SqlDatabaseName")
-        Dim asdasdasd As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WSUS_Dateien.txt", False)
+        Dim outWSUSDateien As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WSUS_Dateien.txt", False)
 
         If Left(BELSATEC.WSUSVersionIntern, 1) = "6" And Left(BELSATEC.WSUSVersionIntern, 1) <> "3" Then
             con2.ConnectionString = "Server=\\.\pipe\Microsoft##WID\tsql\query;Integrated Security=true"
@@ -697,14 +694,14 @@ Public Class WSUSDatenbankAbfrage
                 Try
                     ' For a Nothing slot, ToString throws. The inner Catch swallows that, so the
                     ' trailing slot writes nothing and the loop carries on.
-                    If DateienOut(LngInt).ToString <> "" Then asdasdasd.WriteLine(DateienOut(LngInt) + ";" + WsusContent)
+                    If DateienOut(LngInt).ToString <> "" Then outWSUSDateien.WriteLine(DateienOut(LngInt) + ";" + WsusContent)
                 Catch ex As Exception
                 End Try
 
                 AnzahlDateien += 1
             Next
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         Finally
             If Left(BELSATEC.WSUSVersionIntern, 1) = "6" And Left(BELSATEC.WSUSVersionIntern, 1) <> "3" Then
                 con2.Close()
@@ -713,8 +710,8 @@ Public Class WSUSDatenbankAbfrage
             Else
                 con1.Close()
             End If
-            asdasdasd.Dispose()
-            asdasdasd.Close()
+            outWSUSDateien.Dispose()
+            outWSUSDateien.Close()
             DateienOut = Nothing
             DigestOut = Nothing
             DigestOutArray = Nothing

@@ -20,11 +20,9 @@ Public Class WUA
     Public Function WUVersion() As String
         Try
             Dim aUpdateAgent As WindowsUpdateAgentInfo
-            Dim neueVersion As String
 
             aUpdateAgent = New WindowsUpdateAgentInfo
-            neueVersion = aUpdateAgent.GetInfo("ProductVersionString")
-            Return neueVersion
+            Return aUpdateAgent.GetInfo("ProductVersionString")
         Catch ex As Exception
             Throw (ex)
         End Try
@@ -159,10 +157,10 @@ Public Class WUA
 
         Dim DateiMitPfad As String = Path.Combine(Zielverzeichnis, Path.GetFileName(ArchivDatei))
 
-        If (File.Exists(Path.Combine(Zielverzeichnis, Path.GetFileNameWithoutExtension(DateiMitPfad.ToString()) + ".msp"))) Then
+        If (File.Exists(Path.Combine(Zielverzeichnis, Path.GetFileNameWithoutExtension(DateiMitPfad) + ".msp"))) Then
             ExcludierteDatei = True
         End If
-        If (File.Exists(Path.Combine(Zielverzeichnis, Path.GetFileNameWithoutExtension(DateiMitPfad.ToString()) + ".msi"))) Then
+        If (File.Exists(Path.Combine(Zielverzeichnis, Path.GetFileNameWithoutExtension(DateiMitPfad) + ".msi"))) Then
             ExcludierteDatei = True
         End If
         Return ExcludierteDatei
@@ -197,8 +195,8 @@ Public Class WUA
                 Try
                     ReadF = MyReader.ReadFields()
                     ' The name match here is case-sensitive, unlike the other lookups.
-                    If ReadF(0).ToString = DGUpdate Then
-                        If ReadF(2).ToString = Produkt Then
+                    If ReadF(0) = DGUpdate Then
+                        If ReadF(2) = Produkt Then
                             If ReadF(4) = "sp" Then
                                 CSVDatei = "SP.csv"
                             End If
@@ -268,7 +266,7 @@ Public Class WUA
             Loop
             SRaus.Close()
             SRaus.Dispose()
-            Dim SR As New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Infos_.txt", False, System.Text.Encoding.UTF8)
+            Dim SW As New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Infos_.txt", False, System.Text.Encoding.UTF8)
 
             Dim Werteliste As List(Of String)
             Dim Zeilentext As String
@@ -278,17 +276,17 @@ Public Class WUA
                 ' Only one rule applies per line: a line containing "; " keeps its double spaces.
                 If InStr(Zeile, "; ", CompareMethod.Text) > 0 Then
                     Zeilentext = Replace(Zeile, "; ", ": ")
-                    SR.WriteLine(Zeilentext)
+                    SW.WriteLine(Zeilentext)
                 Else
                     If InStr(Zeile, "&amp;", CompareMethod.Text) > 0 Then
                         Zeilentext = Replace(Zeile, "&amp;", "&amp-")
-                        SR.WriteLine(Zeilentext)
+                        SW.WriteLine(Zeilentext)
                     Else
                         ' InStr never returns less than 0, so every remaining line is written with
                         ' double spaces removed: "a  b" becomes "ab".
                         If InStr(Zeile, "  ", CompareMethod.Text) >= 0 Then
                             Zeilentext = Replace(Zeile, "  ", "")
-                            SR.WriteLine(Zeilentext)
+                            SW.WriteLine(Zeilentext)
                         Else
                         End If
                     End If
@@ -298,14 +296,14 @@ Public Class WUA
 
 
             Next
-            SR.Flush()
-            SR.Dispose()
-            SR.Close()
+            SW.Flush()
+            SW.Dispose()
+            SW.Close()
             ' The temp copy is complete before the original is deleted and replaced by it.
             IO.File.Delete(BELSATEC.InfosTXT)
             IO.File.Move(Environment.GetEnvironmentVariable("temp").ToString + "\Infos_.txt", BELSATEC.InfosTXT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
+            MsgBox(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
         End Try
     End Sub
     ''' <summary>
