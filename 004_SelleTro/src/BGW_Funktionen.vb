@@ -130,9 +130,9 @@ Public Module BGW_Funktionen
         dateiProblem = New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WIM_Problem.bat", False, System.Text.Encoding.UTF8)
         Dim dateiCleanup As System.IO.StreamWriter
         dateiCleanup = New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WIM_Cleanup.bat", False, System.Text.Encoding.UTF8)
-        Dim Änderung As New System.Text.StringBuilder("", 0, 0, 0)
-        Dim ÄnderungProblem As New System.Text.StringBuilder("", 0, 0, 0)
-        Dim ÄnderungCleanup As New System.Text.StringBuilder("", 0, 0, 0)
+        Dim Änderung As New System.Text.StringBuilder
+        Dim ÄnderungProblem As New System.Text.StringBuilder
+        Dim ÄnderungCleanup As New System.Text.StringBuilder
 
         sMountverzeichnis = """" + sMountverzeichnis + """"
 
@@ -296,9 +296,9 @@ Public Module BGW_Funktionen
         dateiProblem = New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WIM_Problem.bat", False, System.Text.Encoding.UTF8)
         Dim dateiCleanup As System.IO.StreamWriter
         dateiCleanup = New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WIM_Cleanup.bat", False, System.Text.Encoding.UTF8)
-        Dim Änderung As New System.Text.StringBuilder("", 0, 0, 0)
-        Dim ÄnderungProblem As New System.Text.StringBuilder("", 0, 0, 0)
-        Dim ÄnderungCleanup As New System.Text.StringBuilder("", 0, 0, 0)
+        Dim Änderung As New System.Text.StringBuilder
+        Dim ÄnderungProblem As New System.Text.StringBuilder
+        Dim ÄnderungCleanup As New System.Text.StringBuilder
 
         sMountverzeichnis = """" + sMountverzeichnis + """"
         ' PfadDISM is replaced here, so discarding always uses dism.exe from %windir%\system32.
@@ -395,8 +395,8 @@ Public Module BGW_Funktionen
         datei = New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WIM.bat", False, System.Text.Encoding.UTF8)
         Dim dateiProblem As System.IO.StreamWriter
         dateiProblem = New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WIM_Problem.bat", False, System.Text.Encoding.UTF8)
-        Dim Änderung As New System.Text.StringBuilder("", 0, 0, 0)
-        Dim ÄnderungProblem As New System.Text.StringBuilder("", 0, 0, 0)
+        Dim Änderung As New System.Text.StringBuilder
+        Dim ÄnderungProblem As New System.Text.StringBuilder
 
         sMountverzeichnis = """" + sMountverzeichnis + """"
         ' PfadDISM is ignored here as well, and the system dism.exe is used.
@@ -461,7 +461,7 @@ Public Module BGW_Funktionen
         Dim Aufruf As String
         Dim datei As System.IO.StreamWriter
         datei = New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WIM.bat", False, System.Text.Encoding.UTF8)
-        Dim Änderung As New System.Text.StringBuilder("", 0, 0, 0)
+        Dim Änderung As New System.Text.StringBuilder
         Dim sMountverzeichnis As String = MountDir
         ' CInt throws for a non-numeric Index outside the Try. At that point WIM.bat has already
         ' been opened but nothing has been written to it yet.
@@ -529,7 +529,7 @@ Public Module BGW_Funktionen
         Dim datei As System.IO.StreamWriter
         datei = New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WIM.bat", False, System.Text.Encoding.UTF8)
 
-        Dim Änderung As New System.Text.StringBuilder("", 0, 0, 0)
+        Dim Änderung As New System.Text.StringBuilder
         Dim DISM As String = PfadDISM
         Dim Aufruf As String
         Dim WIM As String = PfadWIM
@@ -592,7 +592,7 @@ Public Module BGW_Funktionen
         Dim datei As System.IO.StreamWriter
         datei = New System.IO.StreamWriter(Environment.GetEnvironmentVariable("temp").ToString + "\WIM.bat", False, System.Text.Encoding.UTF8)
 
-        Dim Änderung As New System.Text.StringBuilder("", 0, 0, 0)
+        Dim Änderung As New System.Text.StringBuilder
         ' CInt only checks that IndexImage is numeric and throws otherwise. The raw string, not
         ' iIndex, goes into the command.
         Dim iIndex As Integer = CInt(IndexImage)

@@ -19,7 +19,7 @@ Public Module SelleTro
     ''' <summary>
     ''' Used by SysinternalsSuiteAktualisieren, where DownloadFile blocks until the download ends.
     ''' </summary>
-    Private WithEvents ClientWUA As New System.Net.WebClient
+    Private WithEvents Downloadclient As New System.Net.WebClient
 
 #Region "Updaterollup"
     '********************************************************************************************************************************************
@@ -32,39 +32,25 @@ Public Module SelleTro
         ' downloadable file of every software update found. Rows are also added to
         ' BELSATEC.UpdateDaten, and rows for files not yet captured are appended to the UpdatesCSV
         ' list. KulturNachher is overwritten from the installed UI culture before any row uses it.
-        Dim Updateserver2 As String = Updateserver
-        Dim Computer2 As String = Computer
-        Dim CopyFromCache2 As Boolean = CopyFromCache
-        Dim OfflineScan2 As Boolean = OfflineScan
-        Dim WSUSscn22 As String = WSUSscn2
-        Dim KulturNachher2 As String = KulturNachher
-        Dim IsWSUS_Server2 As Boolean = IsWSUS_Server
-        Dim UpdatesCSV2 As String = UpdatesCSV
 
         Dim ComputerOS(2) As String
         Dim Ausgabe As StringBuilder  'Schreiben der Updates
         Dim Ausgabe2 As StringBuilder
-        Dim LocalScan2 As Boolean = LocalScan
-
-        Dim EinAusblenden2 As Boolean = EinAusblenden
-        Dim Ausblenden2 As List(Of String) = Ausblenden
-        Dim Einblenden2 As List(Of String) = Einblenden
 
         Dim Name, Produkt, UpdateID, KBNummer, Updatebeschreibung, Verzeichnis, Beschreibung, Parameter, Architektur As String
-        Dim Conclusion, Hyperlinks, Titel, HinzDatum, Upload_Priority, Installationsparameter As String
+        Dim Conclusion, Hyperlinks, Titel, HinzDatum, Downloadpriorität, Installationsparameter As String
         Dim i As Integer = 0
         Dim ComputerOS2 As String
         Dim WUA2 As New WUA
-        Dim Arch As String
+        Dim Handler As String
         Dim OS_Erkennung2 As New OS_Erkennung
         Dim Bearbeitungsdatum As DateTime
-        Dim ErfassungChef As Boolean
-        Dim sSearchForNextProcessCount As Boolean
+        Dim OfficeUpdate As Boolean
+        Dim HatDownloadInhalte As Boolean
         Dim Sonderfall As String
-        Dim updates_csv As List(Of String) = New List(Of String)
+        Dim Kategorien As List(Of String) = New List(Of String)
         Dim Arch2 As String = Nothing
         Dim Anzahl_Updates As Integer = 0
-        Dim Kultur_XML As String = "DEU"
         Dim ListeFinal As List(Of String) = New List(Of String)
 
         Bearbeitungsdatum = DateTime.Now
@@ -88,7 +74,7 @@ Public Module SelleTro
         Dim UpdateServiceManager As WUApiLib.IUpdateServiceManager
         Dim UpdateService As WUApiLib.IUpdateService
         Dim SearchResult As WUApiLib.ISearchResult
-        Dim Updates4 As WUApiLib.UpdateCollection
+        Dim GebündelteUpdates As WUApiLib.UpdateCollection
         Dim Update As WUApiLib.IUpdate
         Dim iUpdate4 As WUApiLib.IUpdate4
         Dim DownloadContent As WUApiLib.IUpdateDownloadContent
@@ -101,7 +87,7 @@ Public Module SelleTro
             UpdateSession = CreateObject("Microsoft.Update.Session", Computer)
             UpdateSearcher = UpdateSession.CreateUpdateSearcher()
 
-            updates_csv.Clear()
+            Kategorien.Clear()
 
             If Computer.ToLower <> "" Then
                 Try
@@ -148,7 +134,7 @@ Public Module SelleTro
 
             ' Only software updates are requested, so drivers are not part of the result.
             SearchResult = UpdateSearcher.Search("Type='Software'")
-            Updates4 = New WUApiLib.UpdateCollection
+            GebündelteUpdates = New WUApiLib.UpdateCollection
             Dim i1 As Integer = 0
             Dim i2 As Integer = 0
             Anzahl_Updates = SearchResult.Updates.Count
@@ -158,7 +144,7 @@ Public Module SelleTro
                 updCol = CreateObject("Microsoft.Update.UpdateColl")
                 For i1 = 0 To SearchResult.Updates.Count - 1
                     Update = SearchResult.Updates.Item(i1)
-                    Updates4 = Update.BundledUpdates
+                    GebündelteUpdates = Update.BundledUpdates
                     Update.AcceptEula()
                     updCol.add(Update)
                 Next
@@ -175,21 +161,21 @@ Public Module SelleTro
                     UpdateID = "0"
                 End Try
 
-                Updates4 = Update.BundledUpdates
+                GebündelteUpdates = Update.BundledUpdates
                 ' The flag becomes True only when the first bundled update has at least one
                 ' download content. An update without bundled updates throws on Item(0), clears
                 ' the flag and is skipped entirely.
                 Try
-                    For i2 = 0 To Updates4.Item(0).DownloadContents.Count - 1
-                        sSearchForNextProcessCount = True
+                    For i2 = 0 To GebündelteUpdates.Item(0).DownloadContents.Count - 1
+                        HatDownloadInhalte = True
                     Next
                 Catch
-                    sSearchForNextProcessCount = False
+                    HatDownloadInhalte = False
                 End Try
 
-                If sSearchForNextProcessCount Then
-                    For i2 = 0 To Updates4.Item(0).DownloadContents.Count - 1
-                        DownloadContent = Updates4.Item(0).DownloadContents.Item(i2)
+                If HatDownloadInhalte Then
+                    For i2 = 0 To GebündelteUpdates.Item(0).DownloadContents.Count - 1
+                        DownloadContent = GebündelteUpdates.Item(0).DownloadContents.Item(i2)
 
                         ' Express and .psf files are left out. Every other content of the bundle
                         ' yields its own row, so one update can produce several rows.
@@ -200,9 +186,9 @@ Public Module SelleTro
                             Continue For
                         End If
 
-                        Ausgabe = New StringBuilder("", 0, 0, 0)
+                        Ausgabe = New StringBuilder
 
-                        Ausgabe2 = New StringBuilder("", 0, 0, 0)
+                        Ausgabe2 = New StringBuilder
 
                         ' Entries have the form "kb_<number>" and are compared with the first KB
                         ' article ID. Hide runs before unhide, so a KB in both lists ends up
@@ -211,8 +197,8 @@ Public Module SelleTro
                         ' the scan.
                         If EinAusblenden Then
                             'Ausblenden einzelner Updates
-                            For Each Suchdatei3 As String In Ausblenden
-                                If "kb_" & Update.KBArticleIDs(0) = Suchdatei3.ToString Then
+                            For Each KBEintrag As String In Ausblenden
+                                If "kb_" & Update.KBArticleIDs(0) = KBEintrag Then
                                     Update.IsHidden = True
                                     EventLog10(Update.KBArticleIDs(0) & " " & GetText10(3))
                                 End If
@@ -220,8 +206,8 @@ Public Module SelleTro
                             Next
 
                             'Einblenden einzelner Updates
-                            For Each Suchdatei3 As String In Einblenden
-                                If "kb_" & Update.KBArticleIDs(0) = Suchdatei3.ToString Then
+                            For Each KBEintrag As String In Einblenden
+                                If "kb_" & Update.KBArticleIDs(0) = KBEintrag Then
                                     Update.IsHidden = False
                                     EventLog10(Update.KBArticleIDs(0) & " " & GetText10(2))
                                 End If
@@ -299,7 +285,7 @@ Public Module SelleTro
                         End Try
 
                         'Downloadpriorität
-                        Upload_Priority = Update.DownloadPriority.ToString
+                        Downloadpriorität = Update.DownloadPriority.ToString
 
                         Try
                             Ausgabe.Append(DownloadContent.DownloadUrl)
@@ -361,7 +347,7 @@ Public Module SelleTro
                         End Try
 
                         Try
-                            Ausgabe.Append(CultureInfo.InstalledUICulture.DisplayName.ToString)
+                            Ausgabe.Append(CultureInfo.InstalledUICulture.DisplayName)
                             Ausgabe.Append(";")
                         Catch ex As Exception
                             Ausgabe.Append(SpracheGUI.GetText(SpracheDiesesSystem, 0))
@@ -384,7 +370,7 @@ Public Module SelleTro
                         End Try
 
                         'Produktkategorie
-                        ErfassungChef = False
+                        OfficeUpdate = False
                         Produkt = Nothing
 
                         ' A category starting with "windows" ends the loop right after being
@@ -432,18 +418,18 @@ Public Module SelleTro
                                 ' A category name containing "office" sends the CSV rows below to
                                 ' the office branch.
                                 If InStr(1, LCase(categories.Item(i11).Name), "office", CompareMethod.Text) > 0 Then
-                                    ErfassungChef = True
+                                    OfficeUpdate = True
                                 End If
 
                                 If Left(LCase(categories.Item(i11).Name), 7) = "windows" Then
                                     ' Windows categories get the bit width appended, e.g. "Windows
                                     ' 10 (64-Bit)".
-                                    updates_csv.Add(categories.Item(i11).Name + " (" + Arch2 + "-Bit)")
+                                    Kategorien.Add(categories.Item(i11).Name + " (" + Arch2 + "-Bit)")
                                     If InStr(1, categories.Item(i11).Name, "Defender", CompareMethod.Text) = 0 Then
                                         Sonderfall = categories.Item(i11).Name + " (" + Arch2 + "-Bit)"
                                     End If
                                 Else
-                                    updates_csv.Add(categories.Item(i11).Name)
+                                    Kategorien.Add(categories.Item(i11).Name)
                                 End If
 
                             Next
@@ -453,17 +439,17 @@ Public Module SelleTro
                         End Try
 
                         Try
-                            ' The handler ID field is written only when it is not empty. Arch
+                            ' The handler ID field is written only when it is not empty. Handler
                             ' feeds InstParameterBestimmen below.
                             If Not Update.BundledUpdates.Item(0).HandlerID = "" Then
                                 Ausgabe.Append(Update.BundledUpdates.Item(0).HandlerID)
                                 Ausgabe.Append(";")
-                                Arch = Update.BundledUpdates.Item(0).HandlerID
+                                Handler = Update.BundledUpdates.Item(0).HandlerID
                             End If
 
                         Catch ex As Exception
                             Ausgabe.Append(SpracheGUI.GetText(SpracheDiesesSystem, 0))
-                            Arch = SpracheGUI.GetText(SpracheDiesesSystem, 0)
+                            Handler = SpracheGUI.GetText(SpracheDiesesSystem, 0)
                         End Try
 
                         If Update.IsMandatory = True Then
@@ -500,8 +486,8 @@ Public Module SelleTro
                             ' three IDs give "a,b,c". With none, the "not specified" text is
                             ' written.
                             Dim i21 As Byte = 1
-                            For Each Update6 As String In Update.SupersededUpdateIDs
-                                Ausgabe2.Append(Update6.ToString)
+                            For Each ErsetzteUpdateID As String In Update.SupersededUpdateIDs
+                                Ausgabe2.Append(ErsetzteUpdateID)
                                 If i21 <= Update.SupersededUpdateIDs.Count - 1 Then
                                     Ausgabe2.Append(",")
                                 End If
@@ -537,8 +523,8 @@ Public Module SelleTro
                         ' Takes the last "_"-separated part of the download file name, without
                         ' extension: "a_b_c.cab" gives "c". A name without "_" gives the whole
                         ' base name.
-                        Dim Akt_Datum As String() = Split(Path.GetFileName(DownloadContent.DownloadUrl), "_")
-                        Ausgabe.Append(Path.GetFileNameWithoutExtension(Akt_Datum(Akt_Datum.Length - 1)))
+                        Dim Namensteile As String() = Split(Path.GetFileName(DownloadContent.DownloadUrl), "_")
+                        Ausgabe.Append(Path.GetFileNameWithoutExtension(Namensteile(Namensteile.Length - 1)))
                         Ausgabe.Append(";")
 
                         Ausgabe.Append(Verzeichnis)
@@ -564,9 +550,9 @@ Public Module SelleTro
                         ' When no install parameter is known for the handler and file, an
                         ' update-server scan falls back to the OS folder code for "win…" folders
                         ' and for "office".
-                        Installationsparameter = OS_Erkennung2.InstParameterBestimmen(Arch, Name)
+                        Installationsparameter = OS_Erkennung2.InstParameterBestimmen(Handler, Name)
                         If Installationsparameter = "" Then
-                            If IsWSUS_Server2 Then
+                            If IsWSUS_Server Then
                                 If (Left(Verzeichnis, 3) = "win") Then
                                     Installationsparameter = Verzeichnis
                                 End If
@@ -579,7 +565,7 @@ Public Module SelleTro
                         Ausgabe.Append(Installationsparameter)
                         Ausgabe.Append(";")
 
-                        Ausgabe.Append(Upload_Priority)
+                        Ausgabe.Append(Downloadpriorität)
                         Ausgabe.Append(";")
 
                         Ausgabe.Append("BELSATEC3")
@@ -602,17 +588,17 @@ Public Module SelleTro
                             '-                             Updatedateiliste                              -
                             '-----------------------------------------------------------------------------
                             Dim NichtAnzuzeigende As Boolean = False
-                            Dim AnzuzeigendeDatei As Boolean = True
+                            Dim BereitsErfasst As Boolean = True
                             Dim SchwesterOS As String
-                            Dim AnzuzeigendeDatei2 As Boolean = False
+                            Dim ZeileErstellt As Boolean = False
 
                             ' A CSV row is written only when both WUA2.ErfassteDateien and
                             ' WUA2.NichtAnzuzeigendeDateien return False for the file name.
                             NichtAnzuzeigende = WUA2.NichtAnzuzeigendeDateien(Name)
-                            AnzuzeigendeDatei = WUA2.ErfassteDateien(Name)
+                            BereitsErfasst = WUA2.ErfassteDateien(Name)
                             SchwesterOS = OS_Erkennung2.SchwesterSystem(Verzeichnis)
 
-                            If AnzuzeigendeDatei = False Then
+                            If BereitsErfasst = False Then
                                 If NichtAnzuzeigende = False Then
 
                                     '-----------------------------------------------------------------------------
@@ -624,7 +610,7 @@ Public Module SelleTro
                                         ' date; title; link. DateienKopieren and Sequenz_schreiben
                                         ' read these columns by index (4 = phase, 6 = KB), so the
                                         ' order must stay.
-                                        Dim Ausgabe_csv As New StringBuilder("", 0, 0, 0)
+                                        Dim Ausgabe_csv As New StringBuilder
                                         If Left(Name, 7).ToLower = "windows" Then
                                             Ausgabe_csv.Append(Name)
                                             Ausgabe_csv.Append(";")
@@ -652,11 +638,11 @@ Public Module SelleTro
                                             Ausgabe_csv.Append(Titel)
                                             Ausgabe_csv.Append(";")
                                             Ausgabe_csv.Append(Hyperlinks)
-                                            AnzuzeigendeDatei2 = True
+                                            ZeileErstellt = True
                                         End If
                                         ' Non-Windows files of office categories are skipped here
                                         ' because the office branch below writes them.
-                                        If (Left(Name, 7).ToLower <> "windows") And Not ErfassungChef Then
+                                        If (Left(Name, 7).ToLower <> "windows") And Not OfficeUpdate Then
                                             Ausgabe_csv.Append(Name)
                                             Ausgabe_csv.Append(";")
                                             Ausgabe_csv.Append(Installationsparameter)
@@ -676,9 +662,9 @@ Public Module SelleTro
                                             Ausgabe_csv.Append(Titel)
                                             Ausgabe_csv.Append(";")
                                             Ausgabe_csv.Append(Hyperlinks)
-                                            AnzuzeigendeDatei2 = True
+                                            ZeileErstellt = True
                                         End If
-                                        If AnzuzeigendeDatei2 Then
+                                        If ZeileErstellt Then
                                             ' Each row opens, appends and closes the list file, so
                                             ' a later failure leaves earlier rows written.
                                             Using sw As IO.StreamWriter = IO.File.AppendText(UpdatesCSV)
@@ -697,7 +683,7 @@ Public Module SelleTro
                                         ' lookup returned the "not specified" text. An .exe keeps
                                         ' its install parameter; any other file gets the sister
                                         ' folder code as parameter.
-                                        Dim Ausgabe_csv2 As New StringBuilder("", 0, 0, 0)
+                                        Dim Ausgabe_csv2 As New StringBuilder
 
                                         Ausgabe_csv2.Append(Name)
                                         Ausgabe_csv2.Append(";")
@@ -724,7 +710,7 @@ Public Module SelleTro
                                         Ausgabe_csv2.Append(";")
                                         Ausgabe_csv2.Append(Hyperlinks)
 
-                                        If Not ErfassungChef Then
+                                        If Not OfficeUpdate Then
                                             Using sw As IO.StreamWriter = IO.File.AppendText(UpdatesCSV)
                                                 sw.WriteLine(Ausgabe_csv2.ToString)
                                                 sw.Close()
@@ -736,8 +722,8 @@ Public Module SelleTro
                                     ' Office updates get two rows, "<base>.msp" and "<base>.msi",
                                     ' because VerzeichnisAufbereiten moves the files it finds for
                                     ' a cab to those names.
-                                    If ErfassungChef Then
-                                        Dim Ausgabe_csv3 As New StringBuilder("", 0, 0, 0)
+                                    If OfficeUpdate Then
+                                        Dim Ausgabe_csv3 As New StringBuilder
 
                                         Ausgabe_csv3.Append(Path.GetFileNameWithoutExtension(Name) & ".msp")
                                         Ausgabe_csv3.Append(";")
@@ -766,7 +752,7 @@ Public Module SelleTro
                                         End Using
                                         Ausgabe_csv3 = Nothing
 
-                                        Ausgabe_csv4 = New StringBuilder("", 0, 0, 0)
+                                        Ausgabe_csv4 = New StringBuilder
 
                                         Ausgabe_csv4.Append(Path.GetFileNameWithoutExtension(Name) & ".msi")
                                         Ausgabe_csv4.Append(";")
@@ -833,15 +819,12 @@ Public Module SelleTro
     ''' </summary>
     Public Function LokaleWMIAbfrage(QueryString As String, GesuchteInformation As String) As String
 
-        Dim WMIAbfrage As String = QueryString
-        Dim WMIAbgefragtesObjekt As String = GesuchteInformation
-
         Try
-            Dim abfrage As New ManagementObjectSearcher(WMIAbfrage)
+            Dim abfrage As New ManagementObjectSearcher(QueryString)
 
-            For Each verz As ManagementObject In abfrage.Get()
+            For Each Objekt As ManagementObject In abfrage.Get()
                 ' Returns from inside the loop, so only the first object is read.
-                Return verz(WMIAbgefragtesObjekt).ToString
+                Return Objekt(GesuchteInformation).ToString
             Next
 
         Catch ex As Exception
@@ -857,13 +840,13 @@ Public Module SelleTro
     ''' </summary>
     Public Function DateienErmitteln(UpdateID As String) As Boolean
         Dim myOleDbConnection As New OleDb.OleDbConnection
-        Dim myOleDbConnection2 As New SqlClient.SqlConnection
+        Dim mySqlConnection As New SqlClient.SqlConnection
 
-        Dim mySQLCommand As String
+        Dim SQLAbfrage As String
         ' Each array has room for 1000 rows per query. A further row throws; the Catch below shows
         ' it in a message box, and the output files keep what was written until then.
         Dim UpdateRevisionen(999) As String
-        Dim UpdateFileName As String
+        Dim NeuesteRevisionID As String
         Dim UpdateRevision_ID(999) As String
         Dim UpdateFilenameCab(999) As String
         Dim FileDigest(999) As Object
@@ -888,8 +871,8 @@ Public Module SelleTro
         Content_Dir_Was = key2.GetValue("ContentDir")
         SQL_Server = key2.GetValue("SqlServerName")
         SQL_Name = key2.GetValue("SqlDatabaseName")
-        Dim OutdatedListe As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Infos.txt", False, System.Text.Encoding.UTF8)
-        Dim InfosListe As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
+        Dim InfosListe As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Infos.txt", False, System.Text.Encoding.UTF8)
+        Dim AuflistungListe As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\Auflistung_WSUS.txt", True, System.Text.Encoding.UTF8)
 
 
         '''Datenbankzugriffe WSUSv3 bzw. WSUSv2 oder WSUSv1
@@ -897,24 +880,24 @@ Public Module SelleTro
             ' Versions starting with "6" or "10" use the Windows Internal Database through its
             ' named pipe with SqlClient. Every other version goes through OLE DB to the SQL server
             ' and database named in the registry.
-            myOleDbConnection2.ConnectionString = "Server=\\.\pipe\Microsoft##WID\tsql\query;Integrated Security=true"
+            mySqlConnection.ConnectionString = "Server=\\.\pipe\Microsoft##WID\tsql\query;Integrated Security=true"
         ElseIf Left(BELSATEC.WSUSVersionIntern, 2) = "10" Then
-            myOleDbConnection2.ConnectionString = "Server=\\.\pipe\Microsoft##WID\tsql\query;Integrated Security=true"
+            mySqlConnection.ConnectionString = "Server=\\.\pipe\Microsoft##WID\tsql\query;Integrated Security=true"
         Else
             myOleDbConnection.ConnectionString = "Server=" & SQL_Server & ";database=" & SQL_Name & ";Integrated Security=SSPI;Provider=SQLOLEDB"
         End If
 
         Try
             If Left(BELSATEC.WSUSVersionIntern, 1) = "6" And Left(BELSATEC.WSUSVersionIntern, 1) <> "3" Then
-                myOleDbConnection2.Open()
+                mySqlConnection.Open()
             ElseIf Left(BELSATEC.WSUSVersionIntern, 2) = "10" Then
-                myOleDbConnection2.Open()
+                mySqlConnection.Open()
             Else
                 myOleDbConnection.Open()
             End If
 
             ' LIKE with '%' on both sides matches every update ID that contains the given text.
-            mySQLCommand = "SELECT [SUSDB].[dbo].[tbRevision].[revisionid] from [SUSDB].[dbo].[tbRevision], " +
+            SQLAbfrage = "SELECT [SUSDB].[dbo].[tbRevision].[revisionid] from [SUSDB].[dbo].[tbRevision], " +
                                  "[SUSDB].[dbo].[tbUpdate], [SUSDB].[dbo]. [tbupdatetype], [SUSDB].[dbo].[tblocalizedPropertyforRevision], " +
                                  "[SUSDB].[dbo].[tblocalizedProperty] " +
                                  "WHERE ([SUSDB].[dbo].[tbUpdate].[UpdateID] Like '%' + @UpdateID + '%') " +
@@ -927,50 +910,50 @@ Public Module SelleTro
             'Ausgabe analysieren über die ersten Abfragen, Systemsprache ist immer Englisch (1033)
 
             If Left(BELSATEC.WSUSVersionIntern, 1) = "6" And Left(BELSATEC.WSUSVersionIntern, 1) <> "3" Then
-                Dim myOleDbCommand2 As New SqlCommand(mySQLCommand, myOleDbConnection2)
+                Dim mySqlCommand2 As New SqlCommand(SQLAbfrage, mySqlConnection)
                 ' A Nothing UpdateID is sent as an empty string, and the LIKE pattern then matches
                 ' every update.
-                myOleDbCommand2.Parameters.AddWithValue("@UpdateID", If(UpdateID, ""))
-                Dim myOleDbDataReader2 As SqlDataReader = myOleDbCommand2.ExecuteReader
+                mySqlCommand2.Parameters.AddWithValue("@UpdateID", If(UpdateID, ""))
+                Dim mySqlDataReader2 As SqlDataReader = mySqlCommand2.ExecuteReader
                 a = 0
                 b = 0
                 'Abfrage 1, alles aus allen Tabellen, Revision ID (geben immer neueste revision)
-                Do While myOleDbDataReader2.Read()
-                    UpdateRevisionen(a) = myOleDbDataReader2.GetValue(0)
+                Do While mySqlDataReader2.Read()
+                    UpdateRevisionen(a) = mySqlDataReader2.GetValue(0)
                     b = b + 1
                     a = a + 1
                 Loop
 
-                myOleDbDataReader2.Close()
-                myOleDbCommand2 = Nothing
-                myOleDbDataReader2 = Nothing
+                mySqlDataReader2.Close()
+                mySqlCommand2 = Nothing
+                mySqlDataReader2 = Nothing
 
                 ' The IDs are sorted by their number. Unused slots stay Nothing and count as 0, so
                 ' after sorting the last slot holds the greatest ID read. With no rows it is
                 ' Nothing, and the next query receives an empty string.
                 Array.Sort(UpdateRevisionen, Function(x, y) Val(x).CompareTo(Val(y)))
-                UpdateFileName = UpdateRevisionen(UpdateRevisionen.Length - 1)
+                NeuesteRevisionID = UpdateRevisionen(UpdateRevisionen.Length - 1)
 
                 'EXE-Dateinamen ermitteln, wenn sie vorhanden sind
-                mySQLCommand = "SELECT [SUSDB].[dbo].[tbBundleDependency].[BundledRevisionID] from [SUSDB].[dbo].[tbBundleDependency] " +
+                SQLAbfrage = "SELECT [SUSDB].[dbo].[tbBundleDependency].[BundledRevisionID] from [SUSDB].[dbo].[tbBundleDependency] " +
                         "where [SUSDB].[dbo].[tbBundleDependency].[revisionid]=@RevisionID"
 
-                Dim myOleDbCommand3 As New SqlCommand(mySQLCommand, myOleDbConnection2)
-                myOleDbCommand3.Parameters.AddWithValue("@RevisionID", If(UpdateFileName, ""))
-                Dim myOleDbDataReader3 As SqlDataReader = myOleDbCommand3.ExecuteReader
+                Dim mySqlCommand3 As New SqlCommand(SQLAbfrage, mySqlConnection)
+                mySqlCommand3.Parameters.AddWithValue("@RevisionID", If(NeuesteRevisionID, ""))
+                Dim mySqlDataReader3 As SqlDataReader = mySqlCommand3.ExecuteReader
                 a = 0
                 b = 0
                 'Abfrage, alles aus allen Tabellen, Revision ID (geben immer neueste revision)
-                Do While myOleDbDataReader3.Read()
-                    UpdateRevision_ID(a) = myOleDbDataReader3.GetValue(0)
+                Do While mySqlDataReader3.Read()
+                    UpdateRevision_ID(a) = mySqlDataReader3.GetValue(0)
                     b = b + 1
                     a = a + 1
                 Loop
                 Array.Resize(UpdateRevision_ID, b)
 
-                myOleDbDataReader3.Close()
-                myOleDbCommand3 = Nothing
-                myOleDbDataReader3 = Nothing
+                mySqlDataReader3.Close()
+                mySqlCommand3 = Nothing
+                mySqlDataReader3 = Nothing
 
                 'Ermittlung der Dateinamen
                 c = 0
@@ -988,19 +971,19 @@ Public Module SelleTro
                 'Abfrage über Prüfsumme den Dateinamen ermitteln für Revision CAB-Hauptdatei
                 For c = 0 To d
 
-                    mySQLCommand = "SELECT [SUSDB].[dbo].[tbfile].[filename], [SUSDB].[dbo].[tbfile].[filedigest] from [SUSDB].[dbo].[tbfile], [SUSDB].[dbo].[tbfileforrevision] " +
+                    SQLAbfrage = "SELECT [SUSDB].[dbo].[tbfile].[filename], [SUSDB].[dbo].[tbfile].[filedigest] from [SUSDB].[dbo].[tbfile], [SUSDB].[dbo].[tbfileforrevision] " +
                         "where [SUSDB].[dbo].[tbfileforrevision].[filedigest] = [SUSDB].[dbo].[tbfile].[filedigest] " +
                         "and [SUSDB].[dbo].[tbfileforrevision].[revisionid] = @RevisionID"
 
-                    Dim myOleDbCommand4 As New SqlCommand(mySQLCommand, myOleDbConnection2)
-                    myOleDbCommand4.Parameters.AddWithValue("@RevisionID", If(UpdateRevision_ID(c), ""))
-                    Dim myOleDbDataReader4 As SqlDataReader = myOleDbCommand4.ExecuteReader
+                    Dim mySqlCommand4 As New SqlCommand(SQLAbfrage, mySqlConnection)
+                    mySqlCommand4.Parameters.AddWithValue("@RevisionID", If(UpdateRevision_ID(c), ""))
+                    Dim mySqlDataReader4 As SqlDataReader = mySqlCommand4.ExecuteReader
 
-                    Do While myOleDbDataReader4.Read()
+                    Do While mySqlDataReader4.Read()
                         ' a keeps counting across all revisions, so the files of every bundled
                         ' revision share one array, and f ends equal to a.
-                        UpdateFilenameCab(a) = myOleDbDataReader4.GetValue(0)
-                        FileDigest(a) = myOleDbDataReader4.GetValue(1)
+                        UpdateFilenameCab(a) = mySqlDataReader4.GetValue(0)
+                        FileDigest(a) = mySqlDataReader4.GetValue(1)
                         For Each e As Byte In FileDigest(a)
                             ' Each digest byte becomes two upper-case hex digits, so bytes 0A FF
                             ' give "0AFF". The digits are appended to a slot that starts as
@@ -1011,8 +994,8 @@ Public Module SelleTro
                         a = a + 1
                     Loop
                     g = g + 1
-                    myOleDbDataReader4.Close()
-                    myOleDbDataReader4 = Nothing
+                    mySqlDataReader4.Close()
+                    mySqlDataReader4 = Nothing
                 Next
                 ' Trimmed so GetUpperBound below covers only filled slots.
                 Array.Resize(UpdateFilenameCab, f)
@@ -1031,53 +1014,53 @@ Public Module SelleTro
                     If File.Exists(DateinameMitPfad) Then
                         ' Only files present on disk are listed. Rows whose file is missing are
                         ' dropped without a message.
-                        OutdatedListe.WriteLine(UpdateID.ToString & ";" & UpdateFilenameCab(c))
-                        InfosListe.WriteLine(DateinameMitPfad & ";" & UpdateFilenameCab(c))
+                        InfosListe.WriteLine(UpdateID.ToString & ";" & UpdateFilenameCab(c))
+                        AuflistungListe.WriteLine(DateinameMitPfad & ";" & UpdateFilenameCab(c))
                         b = b + 1
                     End If
                 Next
 
             ElseIf Left(BELSATEC.WSUSVersionIntern, 2) = "10" Then
                 ' Same steps as the branch above, on the same SqlClient connection.
-                Dim myOleDbCommand2 As New SqlCommand(mySQLCommand, myOleDbConnection2)
-                myOleDbCommand2.Parameters.AddWithValue("@UpdateID", If(UpdateID, ""))
-                Dim myOleDbDataReader2 As SqlDataReader = myOleDbCommand2.ExecuteReader
+                Dim mySqlCommand2 As New SqlCommand(SQLAbfrage, mySqlConnection)
+                mySqlCommand2.Parameters.AddWithValue("@UpdateID", If(UpdateID, ""))
+                Dim mySqlDataReader2 As SqlDataReader = mySqlCommand2.ExecuteReader
                 a = 0
                 b = 0
                 'Abfrage 1, alles aus allen Tabellen, Revision ID (geben immer neueste revision)
-                Do While myOleDbDataReader2.Read()
-                    UpdateRevisionen(a) = myOleDbDataReader2.GetValue(0)
+                Do While mySqlDataReader2.Read()
+                    UpdateRevisionen(a) = mySqlDataReader2.GetValue(0)
                     b = b + 1
                     a = a + 1
                 Loop
 
-                myOleDbDataReader2.Close()
-                myOleDbCommand2 = Nothing
-                myOleDbDataReader2 = Nothing
+                mySqlDataReader2.Close()
+                mySqlCommand2 = Nothing
+                mySqlDataReader2 = Nothing
 
                 Array.Sort(UpdateRevisionen, Function(x, y) Val(x).CompareTo(Val(y)))
-                UpdateFileName = UpdateRevisionen(UpdateRevisionen.Length - 1)
+                NeuesteRevisionID = UpdateRevisionen(UpdateRevisionen.Length - 1)
 
                 'EXE-Dateinamen ermitteln, wenn sie vorhanden sind
-                mySQLCommand = "SELECT [SUSDB].[dbo].[tbBundleDependency].[BundledRevisionID] from [SUSDB].[dbo].[tbBundleDependency] " +
+                SQLAbfrage = "SELECT [SUSDB].[dbo].[tbBundleDependency].[BundledRevisionID] from [SUSDB].[dbo].[tbBundleDependency] " +
                         "where [SUSDB].[dbo].[tbBundleDependency].[revisionid]=@RevisionID"
 
-                Dim myOleDbCommand3 As New SqlCommand(mySQLCommand, myOleDbConnection2)
-                myOleDbCommand3.Parameters.AddWithValue("@RevisionID", If(UpdateFileName, ""))
-                Dim myOleDbDataReader3 As SqlDataReader = myOleDbCommand3.ExecuteReader
+                Dim mySqlCommand3 As New SqlCommand(SQLAbfrage, mySqlConnection)
+                mySqlCommand3.Parameters.AddWithValue("@RevisionID", If(NeuesteRevisionID, ""))
+                Dim mySqlDataReader3 As SqlDataReader = mySqlCommand3.ExecuteReader
                 a = 0
                 b = 0
                 'Abfrage, alles aus allen Tabellen, Revision ID (geben immer neueste revision)
-                Do While myOleDbDataReader3.Read()
-                    UpdateRevision_ID(a) = myOleDbDataReader3.GetValue(0)
+                Do While mySqlDataReader3.Read()
+                    UpdateRevision_ID(a) = mySqlDataReader3.GetValue(0)
                     b = b + 1
                     a = a + 1
                 Loop
                 Array.Resize(UpdateRevision_ID, b)
 
-                myOleDbDataReader3.Close()
-                myOleDbCommand3 = Nothing
-                myOleDbDataReader3 = Nothing
+                mySqlDataReader3.Close()
+                mySqlCommand3 = Nothing
+                mySqlDataReader3 = Nothing
 
                 'Ermittlung der Dateinamen
                 c = 0
@@ -1093,17 +1076,17 @@ Public Module SelleTro
                 'Abfrage über Prüfsumme den Dateinamen ermitteln für Revision CAB-Hauptdatei
                 For c = 0 To d
 
-                    mySQLCommand = "SELECT [SUSDB].[dbo].[tbfile].[filename], [SUSDB].[dbo].[tbfile].[filedigest] from [SUSDB].[dbo].[tbfile], [SUSDB].[dbo].[tbfileforrevision] " +
+                    SQLAbfrage = "SELECT [SUSDB].[dbo].[tbfile].[filename], [SUSDB].[dbo].[tbfile].[filedigest] from [SUSDB].[dbo].[tbfile], [SUSDB].[dbo].[tbfileforrevision] " +
                         "where [SUSDB].[dbo].[tbfileforrevision].[filedigest] = [SUSDB].[dbo].[tbfile].[filedigest] " +
                         "and [SUSDB].[dbo].[tbfileforrevision].[revisionid] = @RevisionID"
 
-                    Dim myOleDbCommand4 As New SqlCommand(mySQLCommand, myOleDbConnection2)
-                    myOleDbCommand4.Parameters.AddWithValue("@RevisionID", If(UpdateRevision_ID(c), ""))
-                    Dim myOleDbDataReader4 As SqlDataReader = myOleDbCommand4.ExecuteReader
+                    Dim mySqlCommand4 As New SqlCommand(SQLAbfrage, mySqlConnection)
+                    mySqlCommand4.Parameters.AddWithValue("@RevisionID", If(UpdateRevision_ID(c), ""))
+                    Dim mySqlDataReader4 As SqlDataReader = mySqlCommand4.ExecuteReader
 
-                    Do While myOleDbDataReader4.Read()
-                        UpdateFilenameCab(a) = myOleDbDataReader4.GetValue(0)
-                        FileDigest(a) = myOleDbDataReader4.GetValue(1)
+                    Do While mySqlDataReader4.Read()
+                        UpdateFilenameCab(a) = mySqlDataReader4.GetValue(0)
+                        FileDigest(a) = mySqlDataReader4.GetValue(1)
                         For Each e As Byte In FileDigest(a)
                             updateFileDigest(a) += Hex(e).PadLeft(2, "0"c)
                         Next
@@ -1111,8 +1094,8 @@ Public Module SelleTro
                         a = a + 1
                     Loop
                     g = g + 1
-                    myOleDbDataReader4.Close()
-                    myOleDbDataReader4 = Nothing
+                    mySqlDataReader4.Close()
+                    mySqlDataReader4 = Nothing
                 Next
                 Array.Resize(UpdateFilenameCab, f)
 
@@ -1124,15 +1107,15 @@ Public Module SelleTro
                 For c = 0 To UpperBound2
                     DateinameMitPfad = Content_Dir_Was + "\WsusContent\" & Right(updateFileDigest(c), 2) & "\" & updateFileDigest(c) & "." & Right(UpdateFilenameCab(c), 3)
                     If File.Exists(DateinameMitPfad) Then
-                        OutdatedListe.WriteLine(UpdateID.ToString & ";" & UpdateFilenameCab(c))
-                        InfosListe.WriteLine(DateinameMitPfad & ";" & UpdateFilenameCab(c))
+                        InfosListe.WriteLine(UpdateID.ToString & ";" & UpdateFilenameCab(c))
+                        AuflistungListe.WriteLine(DateinameMitPfad & ";" & UpdateFilenameCab(c))
                         b = b + 1
                     End If
                 Next
             Else
                 ' OLE DB only knows positional "?" placeholders, so the named parameter of the
                 ' shared query is replaced before the command is built.
-                Dim myOleDbCommand2 As New OleDb.OleDbCommand(Replace(mySQLCommand, "@UpdateID", "?"), myOleDbConnection)
+                Dim myOleDbCommand2 As New OleDb.OleDbCommand(Replace(SQLAbfrage, "@UpdateID", "?"), myOleDbConnection)
                 myOleDbCommand2.Parameters.AddWithValue("?", If(UpdateID, ""))
                 Dim myOleDbDataReader2 As OleDb.OleDbDataReader = myOleDbCommand2.ExecuteReader
                 a = 0
@@ -1148,14 +1131,14 @@ Public Module SelleTro
                 myOleDbDataReader2 = Nothing
 
                 Array.Sort(UpdateRevisionen, Function(x, y) Val(x).CompareTo(Val(y)))
-                UpdateFileName = UpdateRevisionen(UpdateRevisionen.Length - 1)
+                NeuesteRevisionID = UpdateRevisionen(UpdateRevisionen.Length - 1)
 
                 'EXE-Dateinamen ermitteln, wenn sie vorhanden sind
-                mySQLCommand = "SELECT [SUSDB].[dbo].[tbBundleDependency].[BundledRevisionID] from [SUSDB].[dbo].[tbBundleDependency] " +
+                SQLAbfrage = "SELECT [SUSDB].[dbo].[tbBundleDependency].[BundledRevisionID] from [SUSDB].[dbo].[tbBundleDependency] " +
                         "where [SUSDB].[dbo].[tbBundleDependency].[revisionid]=?"
 
-                Dim myOleDbCommand3 As New OleDb.OleDbCommand(mySQLCommand, myOleDbConnection)
-                myOleDbCommand3.Parameters.AddWithValue("?", If(UpdateFileName, ""))
+                Dim myOleDbCommand3 As New OleDb.OleDbCommand(SQLAbfrage, myOleDbConnection)
+                myOleDbCommand3.Parameters.AddWithValue("?", If(NeuesteRevisionID, ""))
                 Dim myOleDbDataReader3 As OleDb.OleDbDataReader = myOleDbCommand3.ExecuteReader
                 a = 0
                 b = 0
@@ -1184,11 +1167,11 @@ Public Module SelleTro
                 'Abfrage über Prüfsumme den Dateinamen ermitteln für Revision CAB-Hauptdatei
                 For c = 0 To d
 
-                    mySQLCommand = "SELECT [SUSDB].[dbo].[tbfile].[filename], [SUSDB].[dbo].[tbfile].[filedigest] from [SUSDB].[dbo].[tbfile], [SUSDB].[dbo].[tbfileforrevision] " +
+                    SQLAbfrage = "SELECT [SUSDB].[dbo].[tbfile].[filename], [SUSDB].[dbo].[tbfile].[filedigest] from [SUSDB].[dbo].[tbfile], [SUSDB].[dbo].[tbfileforrevision] " +
                         "where [SUSDB].[dbo].[tbfileforrevision].[filedigest] = [SUSDB].[dbo].[tbfile].[filedigest] " +
                         "and [SUSDB].[dbo].[tbfileforrevision].[revisionid] = ?"
 
-                    Dim myOleDbCommand4 As New OleDb.OleDbCommand(mySQLCommand, myOleDbConnection)
+                    Dim myOleDbCommand4 As New OleDb.OleDbCommand(SQLAbfrage, myOleDbConnection)
                     myOleDbCommand4.Parameters.AddWithValue("?", If(UpdateRevision_ID(c), ""))
                     Dim myOleDbDataReader4 As OleDb.OleDbDataReader = myOleDbCommand4.ExecuteReader
 
@@ -1215,8 +1198,8 @@ Public Module SelleTro
                 For c = 0 To UpperBound2
                     DateinameMitPfad = Content_Dir_Was + "\WsusContent\" & Right(updateFileDigest(c), 2) & "\" & updateFileDigest(c) & "." & Right(UpdateFilenameCab(c), 3)
                     If File.Exists(DateinameMitPfad) Then
-                        OutdatedListe.WriteLine(UpdateID.ToString & ";" & UpdateFilenameCab(c))
-                        InfosListe.WriteLine(DateinameMitPfad & ";" & UpdateFilenameCab(c))
+                        InfosListe.WriteLine(UpdateID.ToString & ";" & UpdateFilenameCab(c))
+                        AuflistungListe.WriteLine(DateinameMitPfad & ";" & UpdateFilenameCab(c))
                         b = b + 1
                     End If
                 Next
@@ -1227,19 +1210,19 @@ Public Module SelleTro
         Finally
             'Trennen der Verbindung
             If Left(BELSATEC.WSUSVersionIntern, 1) = "6" And Left(BELSATEC.WSUSVersionIntern, 1) <> "3" Then
-                myOleDbConnection2.Dispose()
-                myOleDbConnection2.Close()
+                mySqlConnection.Dispose()
+                mySqlConnection.Close()
             ElseIf Left(BELSATEC.WSUSVersionIntern, 2) = "10" Then
-                myOleDbConnection2.Dispose()
-                myOleDbConnection2.Close()
+                mySqlConnection.Dispose()
+                mySqlConnection.Close()
             Else
                 myOleDbConnection.Dispose()
                 myOleDbConnection.Close()
             End If
-            OutdatedListe.Dispose()
-            OutdatedListe.Close()
             InfosListe.Dispose()
             InfosListe.Close()
+            AuflistungListe.Dispose()
+            AuflistungListe.Close()
             UpdateFilenameCab = Nothing
             FileDigest = Nothing
             updateFileDigest = Nothing
@@ -1296,17 +1279,17 @@ Public Module SelleTro
     Public Function DeleteDoublicates2(Elemente As List(Of String)) As List(Of String)
         ''Doppelte Einträge aus der Liste löschen
 
-        Dim E3 As List(Of String) = New List(Of String)
+        Dim Liste As List(Of String) = New List(Of String)
 
         For Each Element As String In Elemente
 
-            E3.Add(Element)
+            Liste.Add(Element)
 
         Next
 
-        E3 = DeleteDoublicates(E3)
+        Liste = DeleteDoublicates(Liste)
 
-        Return E3
+        Return Liste
 
     End Function
 
@@ -1326,12 +1309,10 @@ Public Module SelleTro
         '<Phase>;<Beschreibung>;<KBNummer>;<Datum>;<Produkt>;<Link>;<Titel>;<Kultur>;
         Dim Quelle2 As String = Quelle
         Dim Ziel2 As String = Ziel
-        Dim OS_Erkennung2 As New OS_Erkennung
         Dim OS_Erkennung3 As New OS_Erkennung
         Dim Produkt2 As String = OS_Erkennung3.ProduktZuKürzel(Produkt)
         Dim Phase2 As String = Phase
         Dim Info2 As String = Beschreibung
-        Dim Parameter2 As String = Parameter
         Dim KBNummer2 As String = KBNummer
         Dim Datum2 As String = Datum
         Dim Link2 As String = Link
@@ -1374,7 +1355,7 @@ Public Module SelleTro
 
         'Updates.csv erstellen
 
-        Dim Ausgabe_csv As New StringBuilder("", 0, 0, 0)  'Schreiben der Updates
+        Dim Ausgabe_csv As New StringBuilder  'Schreiben der Updates
         Dim Ausgabe_csv2 As StringBuilder  'Schreiben der Updates
 
         Ausgabe_csv.Append(Path.GetFileName(Quelle2))
@@ -1421,7 +1402,7 @@ Public Module SelleTro
 
         'Eintrag für das Schwestersystem
 
-        Ausgabe_csv2 = New StringBuilder("", 0, 0, 0)
+        Ausgabe_csv2 = New StringBuilder
         ' Second row, for the sister system. An .exe keeps the product code as parameter; any
         ' other file gets the sister code.
         Ausgabe_csv2.Append(Path.GetFileName(Quelle2))
@@ -1517,21 +1498,21 @@ Public Module SelleTro
         '-                   Dateien aus .cab-Dateien aufbereiten                    -
         '-----------------------------------------------------------------------------
 
-        Dim Dateikopie As Verwaltung = New Verwaltung
+        Dim Verwaltung2 As Verwaltung = New Verwaltung
 
-        Dim Addi As IEnumerable(Of FileInfo)
+        Dim Dateien As IEnumerable(Of FileInfo)
 
         ' When the registry read failed, Dateiverzeichnis is Nothing and ToString throws here,
         ' outside any Try, to the caller.
-        Addi = (From file In New DirectoryInfo(Dateiverzeichnis.ToString).EnumerateFiles("*.*", SearchOption.TopDirectoryOnly) Select file)
-        For Each Verzeichnisinhalt As FileInfo In Addi
+        Dateien = (From file In New DirectoryInfo(Dateiverzeichnis.ToString).EnumerateFiles("*.*", SearchOption.TopDirectoryOnly) Select file)
+        For Each Verzeichnisinhalt As FileInfo In Dateien
 
             Zaehler = Zaehler + 1
 
             DefUpdate = False
             DefUpdate = WUA2.DefUpdate(Verzeichnisinhalt.Name)
 
-            AnzuzeigendeDatei = Dateikopie.NichtAnzuzeigendeDateien(Verzeichnisinhalt.Name, Dateiverzeichnis)
+            AnzuzeigendeDatei = Verwaltung2.NichtAnzuzeigendeDateien(Verzeichnisinhalt.Name, Dateiverzeichnis)
             ' A definition update is always processed, even when the display list would hide it.
             If DefUpdate Then
                 AnzuzeigendeDatei = False
@@ -1553,16 +1534,15 @@ Public Module SelleTro
                         Dim end_WSUS_Datei As StreamWriter = New StreamWriter(Exclude, True)
                         Try
 
-                            Dim NeuVerzeichnis As StringBuilder = New StringBuilder("", 0, 0, 0)
-                            Dim Name_final As StringBuilder = New StringBuilder("", 0, 0, 0)
+                            Dim Name_final As StringBuilder = New StringBuilder
 
                             ' A new random folder under temp for each cab keeps files of different
                             ' cabs apart and avoids clashes with earlier runs.
                             Dim Verzeichnis_WSUS As New DirectoryInfo(System.Environment.GetEnvironmentVariable("temp").ToString + "\" + Path.GetRandomFileName())
                             Verzeichnis_WSUS.Create()
 
-                            Dim MsiMspKopiert As FileInfo
-                            MsiMspKopiert = New FileInfo(Path.Combine(Ziel_final, Verzeichnisinhalt.Name))
+                            Dim CabDatei As FileInfo
+                            CabDatei = New FileInfo(Path.Combine(Ziel_final, Verzeichnisinhalt.Name))
 
                             File.Copy(Path.Combine(Ziel_final, Verzeichnisinhalt.Name),
                                       Verzeichnis_WSUS.ToString + "\" + Path.GetFileName(Verzeichnisinhalt.ToString), True)
@@ -1576,14 +1556,14 @@ Public Module SelleTro
                             myFiles = Verzeichnis_WSUS.GetFiles()
                             For i As Integer = 0 To (myFiles.GetUpperBound(0))
 
-                                Dim WSUSRoot As FileInfo
-                                WSUSRoot = New FileInfo(Path.Combine(Verzeichnis_WSUS.ToString, myFiles(i).ToString))
+                                Dim EntpackteDatei As FileInfo
+                                EntpackteDatei = New FileInfo(Path.Combine(Verzeichnis_WSUS.ToString, myFiles(i).ToString))
 
                                 ' The temp files take the cab's timestamps, so a moved .msp or
                                 ' .msi carries the date of its cab.
-                                WSUSRoot.LastWriteTime = MsiMspKopiert.LastWriteTime
-                                WSUSRoot.CreationTime = MsiMspKopiert.CreationTime
-                                WSUSRoot.LastAccessTime = MsiMspKopiert.LastAccessTime
+                                EntpackteDatei.LastWriteTime = CabDatei.LastWriteTime
+                                EntpackteDatei.CreationTime = CabDatei.CreationTime
+                                EntpackteDatei.LastAccessTime = CabDatei.LastAccessTime
 
                                 If Path.GetExtension(myFiles(i).ToString) = ".msp" Then
                                     ' The third argument overwrites an existing target, so a rerun
@@ -1598,7 +1578,7 @@ Public Module SelleTro
                                               Path.Combine(Ziel_final, Path.GetFileNameWithoutExtension(Verzeichnisinhalt.Name) & ".msi"), True)
                                     WSUSEndung = "msi"
                                 End If
-                                WSUSRoot = Nothing
+                                EntpackteDatei = Nothing
 
                             Next
                             ' Deletes the temp folder with anything still in it. Files moved above
@@ -1607,7 +1587,7 @@ Public Module SelleTro
                             Verzeichnis_WSUS = Nothing
                             myFiles = Nothing
                             CabDeploy = Nothing
-                            MsiMspKopiert = Nothing
+                            CabDatei = Nothing
 
                             Dim UpdateInfo As FileInfo
 
@@ -1648,7 +1628,7 @@ Public Module SelleTro
             End If
         Next
 
-        Addi = Nothing
+        Dateien = Nothing
 
         '-----------------------------------------------------------------------------
         '-                    Erfassungsstatus abfragen: Ja/Nein                     -
@@ -1656,14 +1636,14 @@ Public Module SelleTro
 
         Dim ZaehlerErfassung As Int32
 
-        Addi = (From file In New DirectoryInfo(Dateiverzeichnis.ToString).EnumerateFiles("*.*", SearchOption.TopDirectoryOnly) Select file)
+        Dateien = (From file In New DirectoryInfo(Dateiverzeichnis.ToString).EnumerateFiles("*.*", SearchOption.TopDirectoryOnly) Select file)
 
         ZaehlerErfassung = 0
 
-        For Each Verzeichnisinhalt As FileInfo In Addi
+        For Each Verzeichnisinhalt As FileInfo In Dateien
 
             ZaehlerErfassung = ZaehlerErfassung + 1
-            AnzuzeigendeDatei = WUA2.ErfassteDateien(Verzeichnisinhalt.Name.ToString)
+            AnzuzeigendeDatei = WUA2.ErfassteDateien(Verzeichnisinhalt.Name)
 
         Next
         VerzeichnisAufbereiten = "ok"
@@ -1744,12 +1724,12 @@ Public Module SelleTro
         Dim Verzeichnis_WSUS1 As DirectoryInfo = New DirectoryInfo(Ziel_final)
 
         Dim Root As DirectoryInfo = New DirectoryInfo(Verzeichnis_WSUS1.ToString)
-        Dim Addi As IEnumerable(Of FileInfo)
-        Dim AnzuzeigendeDatei As Boolean
+        Dim Dateien As IEnumerable(Of FileInfo)
+        Dim Behalten As Boolean
 
-        Addi = (From file In Root.EnumerateFiles("*.*", SearchOption.TopDirectoryOnly) Select file)
-        For Each Verzeichnisinhalt As FileInfo In Addi
-            AnzuzeigendeDatei = False
+        Dateien = (From file In Root.EnumerateFiles("*.*", SearchOption.TopDirectoryOnly) Select file)
+        For Each Verzeichnisinhalt As FileInfo In Dateien
+            Behalten = False
 
             ' The keep list is read again for every file in the folder, so the cost grows with the
             ' number of files times the number of list lines.
@@ -1767,17 +1747,17 @@ Public Module SelleTro
                         currentRow2 = MyReader2.ReadFields()
 
                         If currentRow2(0) = Verzeichnisinhalt.Name Then
-                            AnzuzeigendeDatei = True
+                            Behalten = True
                             Exit While
                         End If
                         ' These two checks keep the files VerzeichnisAufbereiten moved out of a
                         ' listed cab. With "x.cab" in the list, "x.msp" and "x.msi" stay.
                         If Path.GetFileNameWithoutExtension(currentRow2(0)) & ".msp" = Verzeichnisinhalt.Name Then
-                            AnzuzeigendeDatei = True
+                            Behalten = True
                             Exit While
                         End If
                         If Path.GetFileNameWithoutExtension(currentRow2(0)) & ".msi" = Verzeichnisinhalt.Name Then
-                            AnzuzeigendeDatei = True
+                            Behalten = True
                             Exit While
                         End If
                     Catch ex As Exception
@@ -1785,7 +1765,7 @@ Public Module SelleTro
                 End While
                 MyReader2.Close()
             End Using
-            If Not AnzuzeigendeDatei Then
+            If Not Behalten Then
 
 
                 ' A file that cannot be deleted, for example because it is locked, is left in
@@ -1822,7 +1802,6 @@ Public Module SelleTro
     Public Function DateienKopieren(Quelle As String, KBNummern As String)
 
         Dim DateinamenUpdates As String = "Updates.csv"
-        Dim Quelle2 As String = Quelle
 
         Dim DateinamenSP As String = "SP.csv"
         Dim DateinamenPrereq As String = "Prereq.csv"
@@ -1831,7 +1810,7 @@ Public Module SelleTro
         Dim Installationspfad As String
         Dim Quellverzeichnis As String
         Dim Temporär As String
-        Dim anz As Integer = 0
+        Dim Anzahl As Integer = 0
         Dim LnkName As String = GetText10(14) & ".lnk"
         ' Same shortcut name (text 14) as in AufgabenBeimStartVB. Both remove the shortcut of an
         ' earlier run together with its folder.
@@ -1878,7 +1857,7 @@ Public Module SelleTro
                 root.Create()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
+            MsgBox(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
             Exit Function
         End Try
         Try
@@ -1897,27 +1876,27 @@ Public Module SelleTro
             File.Copy(Path.Combine(Quellverzeichnis, "1031.txt"), root.ToString + "\1031.txt", True)
             File.Copy(Path.Combine(Quellverzeichnis, "1033.txt"), root.ToString + "\1033.txt", True)
 
-            Dim KBNummern3 As String()
+            Dim KBListe As String()
             ' "123;456" gives "123" and "456". An empty string gives one empty entry, which
             ' matches rows with an empty KB column.
-            KBNummern3 = Split(KBNummern2.ToString, ";")
+            KBListe = Split(KBNummern2.ToString, ";")
 
             Dim Ziel As String
             Dim NodePath2 As String = "Software\Solvaren\BELSATEC.NET\"
-            Dim Verzeichnis As String
+            Dim UpdatesCsvPfad As String
             Try
                 Dim key2 As RegistryKey
                 key2 = Registry.LocalMachine.OpenSubKey(NodePath2)
                 Ziel = key2.GetValue("Ziel")
-                Verzeichnis = Path.Combine(Ziel, "Updates.csv")
+                UpdatesCsvPfad = Path.Combine(Ziel, "Updates.csv")
             Catch
             End Try
 
-            For Each entry As String In KBNummern3
+            For Each KBNummer As String In KBListe
 
                 Try
                     'Datei holen und in Zielverzeichnis kopieren
-                    Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(Verzeichnis)
+                    Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(UpdatesCsvPfad)
 
                         MyReader.TextFieldType = FileIO.FieldType.Delimited
                         MyReader.SetDelimiters(";")
@@ -1930,9 +1909,9 @@ Public Module SelleTro
 
                             ' Column 6 is the KB column of Updates.csv. Every matching row is
                             ' copied, so a KB with several files copies all of them.
-                            If currentRow(6) = entry Then
+                            If currentRow(6) = KBNummer Then
                                 File.Copy(Path.Combine(Quelle, currentRow(0)), root.ToString + "\" + currentRow(0), True)
-                                anz += 1
+                                Anzahl += 1
                                 ' A sequence file lists further files in its first column. Those
                                 ' are copied from the parent of Quelle, not from Quelle:
                                 ' "D:\Updates" gives "D:\", while "D:\Updates\" gives
@@ -1949,7 +1928,7 @@ Public Module SelleTro
 
                                             currentRow2 = MyReader2.ReadFields()
                                             File.Copy(Path.Combine(Path.GetDirectoryName(Quelle), currentRow2(0)), root.ToString + "\" + currentRow2(0), True)
-                                            anz += 1
+                                            Anzahl += 1
                                         End While
                                     End Using
                                 End If
@@ -1957,7 +1936,7 @@ Public Module SelleTro
                         End While
                     End Using
                 Catch ex As Exception
-                    MsgBox(ex.Message.ToString, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
+                    MsgBox(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
                 End Try
 
                 Try
@@ -1965,7 +1944,7 @@ Public Module SelleTro
                     ' A second pass over the same list writes the install order, one file per
                     ' phase, each line "file;parameter;culture;OS folder" (columns 0, 1, 3, 2).
                     ' Rows with any other phase are copied above but not listed.
-                    Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(Verzeichnis)
+                    Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(UpdatesCsvPfad)
 
                         MyReader.TextFieldType = FileIO.FieldType.Delimited
                         MyReader.SetDelimiters(";")
@@ -1976,7 +1955,7 @@ Public Module SelleTro
 
                             currentRow = MyReader.ReadFields()
 
-                            If currentRow(6) = entry Then
+                            If currentRow(6) = KBNummer Then
 
 
                                 'Sequenzen schreiben
@@ -2001,11 +1980,11 @@ Public Module SelleTro
                         End While
                     End Using
                 Catch ex As Exception
-                    MsgBox(ex.Message.ToString, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
+                    MsgBox(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
 
                 End Try
             Next
-            KBNummern3 = Nothing
+            KBListe = Nothing
 
 
             'Die genauen Kopiervorgänge
@@ -2019,40 +1998,40 @@ Public Module SelleTro
                     File.Copy(Path.Combine(Quellverzeichnis, "LangUpdate.txt"), root.ToString + "\LangUpdate.txt", True)
                 Catch ex As Exception
                 End Try
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "Autorun.inf"), Path.Combine(root.ToString, "Autorun.inf"))
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "Starter.exe"), Path.Combine(root.ToString, "Starter.exe"))
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "Installer.exe"), Path.Combine(root.ToString, "Installer.exe"))
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "Installer2.exe"), Path.Combine(root.ToString, "Installer2.exe"))
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "TaskbarLib.dll"), Path.Combine(root.ToString, "TaskbarLib.dll"))
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "Installer.exe.manifest"), Path.Combine(root.ToString, "Installer.exe.manifest"))
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "Starter.exe.manifest"), Path.Combine(root.ToString, "Starter.exe.manifest"))
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "Interop.WUApiLib.dll"), Path.Combine(root.ToString, "Interop.WUApiLib.dll"))
+                FileCopy(Path.Combine(Quellverzeichnis, "Autorun.inf"), Path.Combine(root.ToString, "Autorun.inf"))
+                FileCopy(Path.Combine(Quellverzeichnis, "Starter.exe"), Path.Combine(root.ToString, "Starter.exe"))
+                FileCopy(Path.Combine(Quellverzeichnis, "Installer.exe"), Path.Combine(root.ToString, "Installer.exe"))
+                FileCopy(Path.Combine(Quellverzeichnis, "Installer2.exe"), Path.Combine(root.ToString, "Installer2.exe"))
+                FileCopy(Path.Combine(Quellverzeichnis, "TaskbarLib.dll"), Path.Combine(root.ToString, "TaskbarLib.dll"))
+                FileCopy(Path.Combine(Quellverzeichnis, "Installer.exe.manifest"), Path.Combine(root.ToString, "Installer.exe.manifest"))
+                FileCopy(Path.Combine(Quellverzeichnis, "Starter.exe.manifest"), Path.Combine(root.ToString, "Starter.exe.manifest"))
+                FileCopy(Path.Combine(Quellverzeichnis, "Interop.WUApiLib.dll"), Path.Combine(root.ToString, "Interop.WUApiLib.dll"))
                 Try
-                    FileCopy(Path.Combine(Quellverzeichnis.ToString, "Autologon.exe"), Path.Combine(root.ToString, "Autologon.exe"))
+                    FileCopy(Path.Combine(Quellverzeichnis, "Autologon.exe"), Path.Combine(root.ToString, "Autologon.exe"))
                 Catch ex As Exception
                 End Try
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "Lang.dll"), Path.Combine(root.ToString, "Lang.dll"))
-                FileCopy(Path.Combine(Quellverzeichnis.ToString, "LangInstaller.dll"), Path.Combine(root.ToString, "LangInstaller.dll"))
+                FileCopy(Path.Combine(Quellverzeichnis, "Lang.dll"), Path.Combine(root.ToString, "Lang.dll"))
+                FileCopy(Path.Combine(Quellverzeichnis, "LangInstaller.dll"), Path.Combine(root.ToString, "LangInstaller.dll"))
                 Try
-                    FileCopy(Path.Combine(Quellverzeichnis.ToString, "PsExec.exe"), Path.Combine(root.ToString, "PsExec.exe"))
+                    FileCopy(Path.Combine(Quellverzeichnis, "PsExec.exe"), Path.Combine(root.ToString, "PsExec.exe"))
                 Catch ex As Exception
                 End Try
-                ' Copies the Updates.csv read above. Verzeichnis is Nothing when the registry read
+                ' Copies the Updates.csv read above. UpdatesCsvPfad is Nothing when the registry read
                 ' failed.
-                FileCopy(Verzeichnis, Path.Combine(root.ToString, "Updates.csv"))
+                FileCopy(UpdatesCsvPfad, Path.Combine(root.ToString, "Updates.csv"))
 
                 'alt
-                If File.Exists(Path.Combine(Quellverzeichnis.ToString, "runasspc.exe")) Then
-                    FileCopy(Path.Combine(Quelle2.ToString, "msvcp60.dll"), Path.Combine(root.ToString, "msvcp60.dll"))
-                    FileCopy(Path.Combine(Quelle2.ToString, "runasspc.exe"), Path.Combine(root.ToString, "runasspc.exe"))
-                    FileCopy(Path.Combine(Quelle2.ToString, "Starter.spc"), Path.Combine(root.ToString, "Starter.spc"))
+                If File.Exists(Path.Combine(Quellverzeichnis, "runasspc.exe")) Then
+                    FileCopy(Path.Combine(Quelle, "msvcp60.dll"), Path.Combine(root.ToString, "msvcp60.dll"))
+                    FileCopy(Path.Combine(Quelle, "runasspc.exe"), Path.Combine(root.ToString, "runasspc.exe"))
+                    FileCopy(Path.Combine(Quelle, "Starter.spc"), Path.Combine(root.ToString, "Starter.spc"))
                 End If
 
             Catch ex As Exception
             End Try
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
+            MsgBox(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
         End Try
 
         'GUI.txt erstellen
@@ -2072,13 +2051,12 @@ Public Module SelleTro
         Ausgabe_GUI1 = New StreamWriter(Path.Combine(root.ToString(), "GUI.txt"), False, System.Text.Encoding.ASCII)
 
         Try
-            Dim SwitchValue As String = GUI
             ' VB treats a Nothing string like "", so any non-empty value is written, and an empty
             ' or missing one writes "ENU;1033".
-            If SwitchValue <> "" Or SwitchValue <> Nothing Then
-                Ausgabe_GUI1.WriteLine(SwitchValue)
+            If GUI <> "" Or GUI <> Nothing Then
+                Ausgabe_GUI1.WriteLine(GUI)
             End If
-            If SwitchValue = "" Or SwitchValue = Nothing Then
+            If GUI = "" Or GUI = Nothing Then
                 'Englisch
                 Ausgabe_GUI1.WriteLine("ENU;1033")
             End If
@@ -2098,8 +2076,8 @@ Public Module SelleTro
         ' run deletes.
         CreateShortcut(Path.Combine(ShortcutPath, LnkName), root.ToString() + "\Starter.exe", "", GetText10(15), root.ToString)
 
-        ' anz counts every copy above, including repeats and files listed in sequence files.
-        DateienKopieren = anz
+        ' Anzahl counts every copy above, including repeats and files listed in sequence files.
+        DateienKopieren = Anzahl
 
     End Function
 
@@ -2135,12 +2113,12 @@ Public Module SelleTro
 
         Try
             Dim verz1 As String
-            Dim dir10 As DirectoryInfo
+            Dim SoftwareDistribution As DirectoryInfo
             Dim exec_wuauserv As Process
             Dim start_exec_wuauserv As ProcessStartInfo
 
             verz1 = System.Environment.GetEnvironmentVariable("windir").ToString + "\SoftwareDistribution"
-            dir10 = New DirectoryInfo(verz1)
+            SoftwareDistribution = New DirectoryInfo(verz1)
 
             start_exec_wuauserv = New ProcessStartInfo()
 
@@ -2183,7 +2161,7 @@ Public Module SelleTro
             Try
                 ' Deleted while the services above are stopped. A failure, such as files still in
                 ' use, is ignored and the restarts go on.
-                dir10.Delete(True)
+                SoftwareDistribution.Delete(True)
             Catch ex As Exception
             End Try
 
@@ -2212,7 +2190,7 @@ Public Module SelleTro
             exec_wuauserv.WaitForExit()
 
 
-            dir10 = Nothing
+            SoftwareDistribution = Nothing
 
         Catch ex As Exception
         End Try
@@ -2230,7 +2208,7 @@ Public Module SelleTro
         '-                   Verzeichnisse anlegen, falls nicht vorhanden            -
         '-----------------------------------------------------------------------------
 
-        Dim list_directory_from_IniFile As String()
+        Dim Vorlagedateien As String()
 
         Dim Produktupdateverzeichnis As String
         Dim Zielverzeichnis As String
@@ -2257,7 +2235,7 @@ Public Module SelleTro
         Try
             ' These files are copied from the install folder into the update folder only when they
             ' are missing there; existing files are never overwritten.
-            list_directory_from_IniFile = New String() {"Exclude.txt", "msvcp60.dll", "Updates.csv", "Exclude_KB.txt", "Windows_11_2025-03_Update.seq", "Windows_11_2025-04_x64.seq"}
+            Vorlagedateien = New String() {"Exclude.txt", "msvcp60.dll", "Updates.csv", "Exclude_KB.txt", "Windows_11_2025-03_Update.seq", "Windows_11_2025-04_x64.seq"}
         Catch ex As Exception
         End Try
 
@@ -2283,12 +2261,12 @@ Public Module SelleTro
             End If
 
             Try
-                For Each verz2 As String In list_directory_from_IniFile
+                For Each Datei As String In Vorlagedateien
 
                     ' The first failing copy ends the loop, and the error goes to the event log.
-                    If File.Exists(Path.Combine(Produktupdateverzeichnis, verz2.ToString)) = False Then
-                        FileCopy(Path.Combine(Quelle, verz2.ToString), Path.Combine(Produktupdateverzeichnis, verz2.ToString))
-                        EventLog10(Path.Combine(Quelle, verz2.ToString) & ", " & Path.Combine(Produktupdateverzeichnis, verz2.ToString))
+                    If File.Exists(Path.Combine(Produktupdateverzeichnis, Datei)) = False Then
+                        FileCopy(Path.Combine(Quelle, Datei), Path.Combine(Produktupdateverzeichnis, Datei))
+                        EventLog10(Path.Combine(Quelle, Datei) & ", " & Path.Combine(Produktupdateverzeichnis, Datei))
                     End If
                 Next
 
@@ -2349,7 +2327,7 @@ Public Module SelleTro
         Try
             ' A failed download is ignored here. The extraction below then fails on the missing
             ' zip and returns its exception.
-            ClientWUA.DownloadFile(New Uri("https://download.sysinternals.com/files/SysinternalsSuite.zip"), Path.Combine(Verzeichnis.ToString, "SysinternalsSuite.zip"))
+            Downloadclient.DownloadFile(New Uri("https://download.sysinternals.com/files/SysinternalsSuite.zip"), Path.Combine(Verzeichnis.ToString, "SysinternalsSuite.zip"))
         Catch ex As Exception
         End Try
 
@@ -2364,17 +2342,17 @@ Public Module SelleTro
 
         Try
             'Entpackte Dateien ins Installationsverzeichnis kopieren
-            Dim Addi2 As IEnumerable(Of FileInfo)
+            Dim Dateien As IEnumerable(Of FileInfo)
             Dim Anzahldateien As Integer
 
-            Addi2 = (From file In New DirectoryInfo(Verzeichnis.ToString).EnumerateFiles("*.*", SearchOption.TopDirectoryOnly) Select file)
+            Dateien = (From file In New DirectoryInfo(Verzeichnis.ToString).EnumerateFiles("*.*", SearchOption.TopDirectoryOnly) Select file)
 
             Anzahldateien = (From file In New DirectoryInfo(Verzeichnis.ToString).EnumerateFiles("*.*", SearchOption.TopDirectoryOnly) Select file).Count
 
-            For Each Verzeichnisinhalt As FileInfo In Addi2
+            For Each Verzeichnisinhalt As FileInfo In Dateien
                 ' Copied with overwrite. A locked target file makes the copy fail and returns that
                 ' exception, with earlier files already replaced.
-                File.Copy(Verzeichnisinhalt.FullName.ToString, Path.Combine(Installationsverzeichnis, Verzeichnisinhalt.Name.ToString), True)
+                File.Copy(Verzeichnisinhalt.FullName, Path.Combine(Installationsverzeichnis, Verzeichnisinhalt.Name), True)
             Next
 
         Catch ex As Exception
@@ -2651,16 +2629,16 @@ Public Module SelleTro
         eventLogger.Source = "Get WSUS Content .NET"
         Try
 
-            Dim CounterBookmark As Integer
+            Dim Eintrag As Integer
             ' Counts down so the newest entries come first.
-            For CounterBookmark = eventLogger.Entries.Count - 1 To 0 Step -1
+            For Eintrag = eventLogger.Entries.Count - 1 To 0 Step -1
 
-                If eventLogger.Entries(CounterBookmark).Source = "Get WSUS Content .NET" Then
-                    Protokoll.WriteLine(CType(eventLogger.Entries(CounterBookmark).TimeGenerated, String) + ";" + eventLogger.Entries(CounterBookmark).Message)
+                If eventLogger.Entries(Eintrag).Source = "Get WSUS Content .NET" Then
+                    Protokoll.WriteLine(CType(eventLogger.Entries(Eintrag).TimeGenerated, String) + ";" + eventLogger.Entries(Eintrag).Message)
 
                 End If
 
-            Next CounterBookmark
+            Next Eintrag
 
         Catch ex As Exception
         End Try
@@ -2747,7 +2725,7 @@ Public Module SelleTro
 
             Catch ex As Exception
                 ' A failure is shown, and the services are restarted anyway.
-                MsgBox(ex.Message.ToString)
+                MsgBox(ex.Message)
             End Try
 
             '******************************************************************************************
@@ -2846,13 +2824,7 @@ Public Module SelleTro
         '-----------------------------------------------------------------------------
 
         'Diskpart-Sequenz schreiben
-        Dim Bootpartitions_Laufwerk As String
         Dim Partitionsgrösse As ULong
-        Dim DiskNummer2 As Byte
-
-        Bootpartitions_Laufwerk = LaufwerkBootpartition
-
-        DiskNummer2 = DiskNummer
 
         Try
             If File.Exists(System.Environment.CurrentDirectory + "\Partition.txt") Then
@@ -2865,7 +2837,7 @@ Public Module SelleTro
             '''Datenträger vorbereiten
             Dim Partition_Neu As StreamWriter = New StreamWriter(System.Environment.CurrentDirectory + "\Partition.txt", False, System.Text.Encoding.UTF8)
 
-            Partition_Neu.WriteLine("select disk " & DiskNummer2)
+            Partition_Neu.WriteLine("select disk " & DiskNummer)
             Partition_Neu.WriteLine("clean")
             Partition_Neu.WriteLine("create partition primary size=200")
             Partition_Neu.WriteLine("format fs=FAT32 label=""BELSATEC-Boot"" quick")
@@ -2882,20 +2854,20 @@ Public Module SelleTro
             Partition_Neu.Close()
 
             'Diskpart mit Partition.txt ausführen
-            Dim exec_wuauserv As Process
-            Dim start_exec_wuauserv As ProcessStartInfo
-            start_exec_wuauserv = New ProcessStartInfo()
-            start_exec_wuauserv.FileName = System.Environment.GetEnvironmentVariable("windir").ToString + "\system32\diskpart.exe"
+            Dim exec_diskpart As Process
+            Dim start_exec_diskpart As ProcessStartInfo
+            start_exec_diskpart = New ProcessStartInfo()
+            start_exec_diskpart.FileName = System.Environment.GetEnvironmentVariable("windir").ToString + "\system32\diskpart.exe"
             ' The script path is quoted because the current directory may contain spaces.
-            start_exec_wuauserv.Arguments = "/s """ + System.Environment.CurrentDirectory + "\Partition.txt"""
+            start_exec_diskpart.Arguments = "/s """ + System.Environment.CurrentDirectory + "\Partition.txt"""
 
-            start_exec_wuauserv.CreateNoWindow = True
-            start_exec_wuauserv.UseShellExecute = True
-            start_exec_wuauserv.WindowStyle = ProcessWindowStyle.Hidden
-            exec_wuauserv = Process.Start(start_exec_wuauserv)
+            start_exec_diskpart.CreateNoWindow = True
+            start_exec_diskpart.UseShellExecute = True
+            start_exec_diskpart.WindowStyle = ProcessWindowStyle.Hidden
+            exec_diskpart = Process.Start(start_exec_diskpart)
             ' Waits for diskpart so the partitions exist before the caller goes on. Its exit code
             ' is not checked.
-            exec_wuauserv.WaitForExit()
+            exec_diskpart.WaitForExit()
 
         Catch ex As Exception
         End Try
@@ -2916,12 +2888,12 @@ Public Module SelleTro
         '-----------------------------------------------------------------------------
         Dim WMIAbfrage As String
         Dim WMIErgebnis As String
-        Dim WMIErgebnis4 As Byte
+        Dim DiskNummer As Byte
         Dim Antecedent As String()
-        Dim Laufwerksbuchstabe3 As String
+        Dim Laufwerksbuchstabe As String
 
         Try
-            Dim Test As WMIQuery = New WMIQuery
+            Dim WMIQuery2 As WMIQuery = New WMIQuery
             Dim Bootpartitions_Laufwerk As String = LaufwerkBootpartition
 
             'Abfrage der HDD-Nummer
@@ -2929,12 +2901,12 @@ Public Module SelleTro
 
             Dim abfrage1 As New ManagementObjectSearcher(WMIAbfrage)
 
-            For Each verz1 As ManagementObject In abfrage1.Get()
+            For Each Zuordnung As ManagementObject In abfrage1.Get()
 
                 ' The letter is searched anywhere in the dependent path, e.g. "G:" in
                 ' …DeviceID="G:". With several matches, the last one wins.
-                If (InStr(verz1("dependent").ToString, Bootpartitions_Laufwerk + ":", CompareMethod.Text)) > 0 Then
-                    WMIErgebnis = verz1("antecedent")
+                If (InStr(Zuordnung("dependent").ToString, Bootpartitions_Laufwerk + ":", CompareMethod.Text)) > 0 Then
+                    WMIErgebnis = Zuordnung("antecedent")
                     ' Antecedent looks like …DeviceID="Disk #1, Partition #0". Splitting at "="
                     ' gives "Disk #1, Partition #0" in quotes, splitting that at "," gives "Disk
                     ' #1 with its opening quote, and splitting at "#" gives 1.
@@ -2943,16 +2915,16 @@ Public Module SelleTro
                     Antecedent = Split(Antecedent(0), "#")
                     ' CByte throws for a disk number above 255, and the Catch then leaves the
                     ' result at 0.
-                    WMIErgebnis4 = CByte(Antecedent(1))
+                    DiskNummer = CByte(Antecedent(1))
                 End If
 
             Next
 
             ' Quotes are removed so the result compares with "G:".
-            Laufwerksbuchstabe3 = Replace(Test.PrüfungDisknummerWMI(WMIErgebnis4), Chr(34), "")
+            Laufwerksbuchstabe = Replace(WMIQuery2.PrüfungDisknummerWMI(DiskNummer), ControlChars.Quote, "")
 
-            If Laufwerksbuchstabe3 = UCase(Bootpartitions_Laufwerk) + ":" Then
-                PrüfungHDD = WMIErgebnis4
+            If Laufwerksbuchstabe = UCase(Bootpartitions_Laufwerk) + ":" Then
+                PrüfungHDD = DiskNummer
                 Exit Function
             End If
             WMIErgebnis = Nothing
@@ -2977,15 +2949,11 @@ Public Module SelleTro
         '-                      Festplatte abschliessend konfigurieren               -
         '-----------------------------------------------------------------------------
 
-        Dim LaufwerkBoot2 As String = LaufwerkBoot
-        Dim Laufwerkdaten2 As String = LaufwerkDaten
-        Dim Productkey2 As String = Productkey
-
         ' The queries run lazily, so errors such as an unreadable folder surface inside the loops
         ' below. One such error stops the remaining walk of both drives.
-        Dim WindowsVerzeichnisDatei = From file In New DirectoryInfo(LaufwerkBoot2).EnumerateFiles("*.*", SearchOption.AllDirectories)
+        Dim WindowsVerzeichnisDatei = From file In New DirectoryInfo(LaufwerkBoot).EnumerateFiles("*.*", SearchOption.AllDirectories)
                                       Select file
-        Dim WindowsInstallVerzeichnisDatei = From file In New DirectoryInfo(Laufwerkdaten2).EnumerateFiles("*.*", SearchOption.AllDirectories)
+        Dim WindowsInstallVerzeichnisDatei = From file In New DirectoryInfo(LaufwerkDaten).EnumerateFiles("*.*", SearchOption.AllDirectories)
                                              Select file
 
         Try
@@ -3009,16 +2977,16 @@ Public Module SelleTro
             ' Written at the root of the data drive, whatever subfolder is given: "H:\Install"
             ' writes "H:\sources\PID.txt". The sources folder must already exist.
             Dim Product_Key As New StreamWriter _
-            (Path.Combine(Path.GetPathRoot(Laufwerkdaten2), "sources", "PID.txt"), False, System.Text.Encoding.ASCII)
+            (Path.Combine(Path.GetPathRoot(LaufwerkDaten), "sources", "PID.txt"), False, System.Text.Encoding.ASCII)
 
             Product_Key.WriteLine("[PID]")
-            Product_Key.WriteLine("Value=" & Productkey2)
+            Product_Key.WriteLine("Value=" & Productkey)
             Product_Key.Flush()
             Product_Key.Dispose()
             Product_Key.Close()
 
             ' Empty EditionID, Channel Retail and VL 0. The file is overwritten on each run.
-            Dim Edition_ID As New StreamWriter(Path.Combine(Path.GetPathRoot(Laufwerkdaten2), "sources", "ei.cfg"), False, System.Text.Encoding.ASCII)
+            Dim Edition_ID As New StreamWriter(Path.Combine(Path.GetPathRoot(LaufwerkDaten), "sources", "ei.cfg"), False, System.Text.Encoding.ASCII)
             Edition_ID.WriteLine("[EditionID]")
             Edition_ID.WriteLine("")
             Edition_ID.WriteLine("[Channel]")
@@ -3053,15 +3021,15 @@ Public Module SelleTro
         ' "g:\" becomes the boot drive root and "[h:]" the data drive letter. Boot "G:\" and data
         ' "H:\Install" give "/store G:\efi\microsoft\boot\bcd" and
         ' "ramdisk=[H:]\sources\boot.wim".
-        Boot1 = Replace(Boot1, "g:\", Path.GetPathRoot(LaufwerkBoot2))
-        Boot1 = Replace(Boot1, "[h:]", "[" & Left(Path.GetPathRoot(Laufwerkdaten2), 2) & "]")
-        Boot2 = Replace(Boot2, "g:\", Path.GetPathRoot(LaufwerkBoot2))
-        Boot2 = Replace(Boot2, "[h:]", "[" & Left(Path.GetPathRoot(Laufwerkdaten2), 2) & "]")
+        Boot1 = Replace(Boot1, "g:\", Path.GetPathRoot(LaufwerkBoot))
+        Boot1 = Replace(Boot1, "[h:]", "[" & Left(Path.GetPathRoot(LaufwerkDaten), 2) & "]")
+        Boot2 = Replace(Boot2, "g:\", Path.GetPathRoot(LaufwerkBoot))
+        Boot2 = Replace(Boot2, "[h:]", "[" & Left(Path.GetPathRoot(LaufwerkDaten), 2) & "]")
 
-        Boot3 = Replace(Boot3, "g:\", Path.GetPathRoot(LaufwerkBoot2))
-        Boot3 = Replace(Boot3, "[h:]", "[" & Left(Path.GetPathRoot(Laufwerkdaten2), 2) & "]")
-        Boot4 = Replace(Boot4, "g:\", Path.GetPathRoot(LaufwerkBoot2))
-        Boot4 = Replace(Boot4, "[h:]", "[" & Left(Path.GetPathRoot(Laufwerkdaten2), 2) & "]")
+        Boot3 = Replace(Boot3, "g:\", Path.GetPathRoot(LaufwerkBoot))
+        Boot3 = Replace(Boot3, "[h:]", "[" & Left(Path.GetPathRoot(LaufwerkDaten), 2) & "]")
+        Boot4 = Replace(Boot4, "g:\", Path.GetPathRoot(LaufwerkBoot))
+        Boot4 = Replace(Boot4, "[h:]", "[" & Left(Path.GetPathRoot(LaufwerkDaten), 2) & "]")
 
         writer.WriteLine(Boot1)
         writer.WriteLine(Boot2)
@@ -3072,20 +3040,20 @@ Public Module SelleTro
         writer.Close()
 
         Try
-            Dim wimPath As String = System.Environment.GetEnvironmentVariable("temp").ToString + "\Bootloader.bat"
+            Dim BatchPfad As String = System.Environment.GetEnvironmentVariable("temp").ToString + "\Bootloader.bat"
             Dim args As String = ""
 
-            Dim exec_wuauserv As Process
-            Dim start_exec_wuauserv As ProcessStartInfo
-            start_exec_wuauserv = New ProcessStartInfo()
-            start_exec_wuauserv.FileName = wimPath
-            start_exec_wuauserv.Arguments = args
-            start_exec_wuauserv.CreateNoWindow = True
-            start_exec_wuauserv.UseShellExecute = True
-            start_exec_wuauserv.WindowStyle = ProcessWindowStyle.Hidden
-            exec_wuauserv = Process.Start(start_exec_wuauserv)
+            Dim exec_Bootloader As Process
+            Dim start_exec_Bootloader As ProcessStartInfo
+            start_exec_Bootloader = New ProcessStartInfo()
+            start_exec_Bootloader.FileName = BatchPfad
+            start_exec_Bootloader.Arguments = args
+            start_exec_Bootloader.CreateNoWindow = True
+            start_exec_Bootloader.UseShellExecute = True
+            start_exec_Bootloader.WindowStyle = ProcessWindowStyle.Hidden
+            exec_Bootloader = Process.Start(start_exec_Bootloader)
             ' bcdedit is found through PATH. The exit code of the batch is not checked.
-            exec_wuauserv.WaitForExit()
+            exec_Bootloader.WaitForExit()
         Catch ex As Exception
 
         End Try
@@ -3103,18 +3071,12 @@ Public Module SelleTro
     Public Function EventLog10(Text As String) As Boolean
 
         'Log aufzeichnen
-        Dim sMessage As String
-        Dim oEventLog As New System.Diagnostics.EventLog("Application")
-
-
-        sMessage = Text
-
         Try
             System.Diagnostics.EventLog.CreateEventSource("Get WSUS Content .NET", "Application")
-            System.Diagnostics.EventLog.WriteEntry("Get WSUS Content .NET", sMessage, System.Diagnostics.EventLogEntryType.Information, 0)
+            System.Diagnostics.EventLog.WriteEntry("Get WSUS Content .NET", Text, System.Diagnostics.EventLogEntryType.Information, 0)
 
         Catch ex As Exception
-            System.Diagnostics.EventLog.WriteEntry("Get WSUS Content .NET", sMessage, System.Diagnostics.EventLogEntryType.Information, 0)
+            System.Diagnostics.EventLog.WriteEntry("Get WSUS Content .NET", Text, System.Diagnostics.EventLogEntryType.Information, 0)
         End Try
 
     End Function
@@ -3125,18 +3087,15 @@ Public Module SelleTro
     ''' </summary>
     Public Function GetText10(Index As Integer) As String
 
-        Dim Zufall As String
+        Dim Sprache As String
 
-        Zufall = Sprache10()
+        Sprache = Sprache10()
 
-        Dim SprachNr As String
-        SprachNr = CType(Index, String)
-
-        Select Case Zufall
+        Select Case Sprache
             Case "DEU"
-                Return DEU(SprachNr)
+                Return DEU(Index)
             Case "ENU"
-                Return ENU(SprachNr)
+                Return ENU(Index)
             Case Else
                 Return "Fehler"
         End Select
@@ -3149,11 +3108,8 @@ Public Module SelleTro
     ''' </summary>
     Public Function DEU(Index As Integer) As String
 
-        Dim Index2 As Integer
-        Index2 = Index
-
         Try
-            Select Case Index2
+            Select Case Index
                 Case 0
                     Return "Keine Angabe"
                 Case 1
@@ -3188,7 +3144,7 @@ Public Module SelleTro
                     Return "Installiert die von Ihnen ausgewählten Updates"
             End Select
         Catch ex As Exception
-            Return ex.Message.ToString
+            Return ex.Message
         End Try
 
         Return "Keine Angabe"
@@ -3198,11 +3154,8 @@ Public Module SelleTro
 
     Public Function ENU(Index As Integer) As String
 
-        Dim Index2 As Integer
-        Index2 = Index
-
         Try
-            Select Case Index2
+            Select Case Index
                 Case 0
                     Return "Not specified"
                 Case 1
@@ -3237,7 +3190,7 @@ Public Module SelleTro
                     Return "Installs the selected updates"
             End Select
         Catch ex As Exception
-            Return ex.Message.ToString
+            Return ex.Message
         End Try
 
         Return "Not specified"
@@ -3323,7 +3276,7 @@ Public Module SelleTro
     ''' </summary>
     Public Function WimInfo()
 
-        Dim Installationsverzeichnis As String
+        Dim InstallWimPfad As String
         Dim NodePath As String = "Software\Solvaren\BELSATEC.NET\"
         Dim Zielverzeichnis As String
 
@@ -3335,24 +3288,24 @@ Public Module SelleTro
             Dim key As RegistryKey
             key = Registry.LocalMachine.OpenSubKey(NodePath)
             Zielverzeichnis = key.GetValue("Ziel")
-            Installationsverzeichnis = Path.Combine(Zielverzeichnis, "DVD", "sources", "Install.wim")
+            InstallWimPfad = Path.Combine(Zielverzeichnis, "DVD", "sources", "Install.wim")
         Catch
         End Try
 
         'Pfad für DISM anpassen
 
         Dim DISMPfad As String = Path.Combine(System.Environment.GetEnvironmentVariable("windir").ToString, "system32\dism.exe")
-        Dim DISMVerzeichnis As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.bat", False, System.Text.Encoding.UTF8)
+        Dim WimInfoBatch As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.bat", False, System.Text.Encoding.UTF8)
 
         Try
-            DISMVerzeichnis.WriteLine("@echo off")
-            DISMVerzeichnis.WriteLine("cls")
-            DISMVerzeichnis.WriteLine("pushd " + Path.GetDirectoryName(DISMPfad))
-            DISMVerzeichnis.WriteLine("""" & DISMPfad & """" + " /get-wiminfo /wimfile:" + Installationsverzeichnis + ">>""" + System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.txt""")
-            DISMVerzeichnis.Close()
-            DISMVerzeichnis = Nothing
+            WimInfoBatch.WriteLine("@echo off")
+            WimInfoBatch.WriteLine("cls")
+            WimInfoBatch.WriteLine("pushd " + Path.GetDirectoryName(DISMPfad))
+            WimInfoBatch.WriteLine("""" & DISMPfad & """" + " /get-wiminfo /wimfile:" + InstallWimPfad + ">>""" + System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.txt""")
+            WimInfoBatch.Close()
+            WimInfoBatch = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
+            MsgBox(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
         End Try
 
         Try
@@ -3362,49 +3315,49 @@ Public Module SelleTro
                 IO.File.Delete(System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.txt")
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
+            MsgBox(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
         End Try
 
         Try
 
             Try
-                Dim wimPath As String = System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.bat"
+                Dim BatchPfad As String = System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.bat"
                 Dim args As String = ""
 
-                Dim exec_wuauserv As Process
-                Dim start_exec_wuauserv As ProcessStartInfo
-                start_exec_wuauserv = New ProcessStartInfo
-                start_exec_wuauserv.FileName = wimPath
-                start_exec_wuauserv.Arguments = args
-                start_exec_wuauserv.CreateNoWindow = True
-                start_exec_wuauserv.UseShellExecute = True
-                start_exec_wuauserv.WindowStyle = ProcessWindowStyle.Hidden
-                exec_wuauserv = Process.Start(start_exec_wuauserv)
-                exec_wuauserv.WaitForExit()
+                Dim exec_WimInfo As Process
+                Dim start_exec_WimInfo As ProcessStartInfo
+                start_exec_WimInfo = New ProcessStartInfo
+                start_exec_WimInfo.FileName = BatchPfad
+                start_exec_WimInfo.Arguments = args
+                start_exec_WimInfo.CreateNoWindow = True
+                start_exec_WimInfo.UseShellExecute = True
+                start_exec_WimInfo.WindowStyle = ProcessWindowStyle.Hidden
+                exec_WimInfo = Process.Start(start_exec_WimInfo)
+                exec_WimInfo.WaitForExit()
             Catch ex As Exception
             End Try
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
+            MsgBox(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Information")
 
         End Try
 
         'Ergebnis anzeigen
-        Dim wimPath_run As String = System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.txt"
+        Dim WimInfoTxt As String = System.Environment.GetEnvironmentVariable("temp").ToString + "\WimInfo.txt"
         Dim args_run As String = ""
 
-        Dim exec_wuauserv_run As Process
-        Dim start_exec_wuauserv_run As ProcessStartInfo
-        start_exec_wuauserv_run = New ProcessStartInfo
-        start_exec_wuauserv_run.FileName = wimPath_run
-        start_exec_wuauserv_run.Arguments = args_run
-        start_exec_wuauserv_run.CreateNoWindow = True
-        start_exec_wuauserv_run.UseShellExecute = True
-        start_exec_wuauserv_run.WindowStyle = ProcessWindowStyle.Hidden
+        Dim exec_WimInfoAnzeige As Process
+        Dim start_exec_WimInfoAnzeige As ProcessStartInfo
+        start_exec_WimInfoAnzeige = New ProcessStartInfo
+        start_exec_WimInfoAnzeige.FileName = WimInfoTxt
+        start_exec_WimInfoAnzeige.Arguments = args_run
+        start_exec_WimInfoAnzeige.CreateNoWindow = True
+        start_exec_WimInfoAnzeige.UseShellExecute = True
+        start_exec_WimInfoAnzeige.WindowStyle = ProcessWindowStyle.Hidden
         ' UseShellExecute opens the .txt with the program registered for that type, and
         ' WaitForExit blocks until that program closes.
-        exec_wuauserv_run = Process.Start(start_exec_wuauserv_run)
-        exec_wuauserv_run.WaitForExit()
+        exec_WimInfoAnzeige = Process.Start(start_exec_WimInfoAnzeige)
+        exec_WimInfoAnzeige.WaitForExit()
 
         WimInfo = "ok"
     End Function
@@ -3424,8 +3377,8 @@ Public Module SelleTro
 
         Dim WIM_Bearbeitung As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\WIM.bat", False, System.Text.Encoding.UTF8)
         Dim WIM_Bearbeitung2 As StreamWriter = New StreamWriter(System.Environment.GetEnvironmentVariable("temp").ToString + "\WIM_Problem.bat", False, System.Text.Encoding.UTF8)
-        Dim Dateiname1 As StringBuilder = New StringBuilder("", 0, 0, 0)
-        Dim Dateiname2 As StringBuilder = New StringBuilder("", 0, 0, 0)
+        Dim MountZeile As StringBuilder = New StringBuilder
+        Dim UnmountZeile As StringBuilder = New StringBuilder
 
         ' Example: "/Unmount-wim /Mountdir:C:\Mount /discard".
         UmountBefehl = ("/Unmount-wim" & " " & "/Mountdir:" + Mountdir2 + " " & "/discard")
@@ -3435,9 +3388,9 @@ Public Module SelleTro
         WIM_Bearbeitung.WriteLine("@echo off")
         WIM_Bearbeitung.WriteLine("cls")
 
-        Dateiname1.Append("""" & PfadDISM2 & """")
-        Dateiname1.Append(" " & MountBefehl)
-        WIM_Bearbeitung.WriteLine(Dateiname1.ToString)
+        MountZeile.Append("""" & PfadDISM2 & """")
+        MountZeile.Append(" " & MountBefehl)
+        WIM_Bearbeitung.WriteLine(MountZeile.ToString)
         WIM_Bearbeitung.Flush()
         WIM_Bearbeitung.Dispose()
         WIM_Bearbeitung.Close()
@@ -3445,9 +3398,9 @@ Public Module SelleTro
         WIM_Bearbeitung2.WriteLine("@echo off")
         WIM_Bearbeitung2.WriteLine("cls")
 
-        Dateiname2.Append("""" & PfadDISM2 & """")
-        Dateiname2.Append(" " & UmountBefehl)
-        WIM_Bearbeitung2.WriteLine(Dateiname2.ToString)
+        UnmountZeile.Append("""" & PfadDISM2 & """")
+        UnmountZeile.Append(" " & UmountBefehl)
+        WIM_Bearbeitung2.WriteLine(UnmountZeile.ToString)
         WIM_Bearbeitung2.Flush()
 
         WIM_Bearbeitung.Dispose()
@@ -3465,19 +3418,19 @@ Public Module SelleTro
             ' Errors while starting or waiting for the mount batch are swallowed, and the function
             ' still returns "ok".
             Try
-                Dim wimPath As String = System.Environment.GetEnvironmentVariable("temp").ToString + "\WIM.bat"
+                Dim BatchPfad As String = System.Environment.GetEnvironmentVariable("temp").ToString + "\WIM.bat"
                 Dim args As String = ""
 
-                Dim exec_wuauserv As Process
-                Dim start_exec_wuauserv As ProcessStartInfo
-                start_exec_wuauserv = New ProcessStartInfo
-                start_exec_wuauserv.FileName = wimPath
-                start_exec_wuauserv.Arguments = args
-                start_exec_wuauserv.CreateNoWindow = True
-                start_exec_wuauserv.UseShellExecute = True
-                start_exec_wuauserv.WindowStyle = ProcessWindowStyle.Hidden
-                exec_wuauserv = Process.Start(start_exec_wuauserv)
-                exec_wuauserv.WaitForExit()
+                Dim exec_WIM As Process
+                Dim start_exec_WIM As ProcessStartInfo
+                start_exec_WIM = New ProcessStartInfo
+                start_exec_WIM.FileName = BatchPfad
+                start_exec_WIM.Arguments = args
+                start_exec_WIM.CreateNoWindow = True
+                start_exec_WIM.UseShellExecute = True
+                start_exec_WIM.WindowStyle = ProcessWindowStyle.Hidden
+                exec_WIM = Process.Start(start_exec_WIM)
+                exec_WIM.WaitForExit()
             Catch ex As Exception
             End Try
         Catch ex As Exception
@@ -3486,16 +3439,16 @@ Public Module SelleTro
             Dim wimProblem As String = System.Environment.GetEnvironmentVariable("temp").ToString + "\WIM_Problem.bat"
             Dim args As String = ""
 
-            Dim exec_wuauserv As Process
-            Dim start_exec_wuauserv As ProcessStartInfo
-            start_exec_wuauserv = New ProcessStartInfo
-            start_exec_wuauserv.FileName = wimProblem
-            start_exec_wuauserv.Arguments = args
-            start_exec_wuauserv.CreateNoWindow = True
-            start_exec_wuauserv.UseShellExecute = True
-            start_exec_wuauserv.WindowStyle = ProcessWindowStyle.Hidden
-            exec_wuauserv = Process.Start(start_exec_wuauserv)
-            exec_wuauserv.WaitForExit()
+            Dim exec_WIM As Process
+            Dim start_exec_WIM As ProcessStartInfo
+            start_exec_WIM = New ProcessStartInfo
+            start_exec_WIM.FileName = wimProblem
+            start_exec_WIM.Arguments = args
+            start_exec_WIM.CreateNoWindow = True
+            start_exec_WIM.UseShellExecute = True
+            start_exec_WIM.WindowStyle = ProcessWindowStyle.Hidden
+            exec_WIM = Process.Start(start_exec_WIM)
+            exec_WIM.WaitForExit()
 
             Return "nok"
 
@@ -3524,19 +3477,19 @@ Public Module SelleTro
 
         'Treiber extrahieren
         Try
-            Dim wimPath As String = Path.Combine(System.Environment.GetEnvironmentVariable("windir").ToString, "system32\dism.exe")
+            Dim DISMPfad As String = Path.Combine(System.Environment.GetEnvironmentVariable("windir").ToString, "system32\dism.exe")
             Dim args As String = "/online /export-driver " + "/destination:" + Ziel2
 
-            Dim exec_wuauserv As Process
-            Dim start_exec_wuauserv As ProcessStartInfo
-            start_exec_wuauserv = New ProcessStartInfo
-            start_exec_wuauserv.FileName = wimPath
-            start_exec_wuauserv.Arguments = args
-            start_exec_wuauserv.CreateNoWindow = True
-            start_exec_wuauserv.UseShellExecute = True
-            start_exec_wuauserv.WindowStyle = ProcessWindowStyle.Hidden
-            exec_wuauserv = Process.Start(start_exec_wuauserv)
-            exec_wuauserv.WaitForExit()
+            Dim exec_dism As Process
+            Dim start_exec_dism As ProcessStartInfo
+            start_exec_dism = New ProcessStartInfo
+            start_exec_dism.FileName = DISMPfad
+            start_exec_dism.Arguments = args
+            start_exec_dism.CreateNoWindow = True
+            start_exec_dism.UseShellExecute = True
+            start_exec_dism.WindowStyle = ProcessWindowStyle.Hidden
+            exec_dism = Process.Start(start_exec_dism)
+            exec_dism.WaitForExit()
         Catch ex As Exception
             EventLog10(ex.Message)
         End Try
@@ -3559,13 +3512,13 @@ Public Module SelleTro
         Temp_Verzeichnis = System.Environment.GetEnvironmentVariable("temp").ToString
         Instalationsverzeichnis = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
 
-        For Each datei3 As String In Dateien_loeschen
+        For Each Datei As String In Dateien_loeschen
             Try
-                If File.Exists(Path.Combine(Temp_Verzeichnis, datei3.ToString)) Then
-                    File.Delete(Path.Combine(Temp_Verzeichnis, datei3.ToString))
+                If File.Exists(Path.Combine(Temp_Verzeichnis, Datei)) Then
+                    File.Delete(Path.Combine(Temp_Verzeichnis, Datei))
                 End If
-                If File.Exists(Path.Combine(Instalationsverzeichnis, datei3.ToString)) Then
-                    File.Delete(Path.Combine(Instalationsverzeichnis, datei3.ToString))
+                If File.Exists(Path.Combine(Instalationsverzeichnis, Datei)) Then
+                    File.Delete(Path.Combine(Instalationsverzeichnis, Datei))
                 End If
             Catch ex As Exception
             End Try
@@ -3576,10 +3529,10 @@ Public Module SelleTro
             Dim MyShortcut As Object
             ' Uses the current user's desktop. The shortcut is loaded before its file is deleted,
             ' so the target path is still known.
-            MyShortcut = WshShell.CreateShortcut(Environment.GetFolderPath(Environment.SpecialFolder.Desktop).ToString + "\" + GetText10(4) + ".lnk")
+            MyShortcut = WshShell.CreateShortcut(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\" + GetText10(4) + ".lnk")
 
-            If File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Desktop).ToString + "\" + GetText10(4) + ".lnk") Then
-                File.Delete(Environment.GetFolderPath(Environment.SpecialFolder.Desktop).ToString + "\" + GetText10(4) + ".lnk")
+            If File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\" + GetText10(4) + ".lnk") Then
+                File.Delete(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\" + GetText10(4) + ".lnk")
             End If
 
             Try
@@ -3604,7 +3557,7 @@ Public Module SelleTro
     ''' </summary>
     Public Sub Sequenz_schreiben(Dateiname As String, Phase As String, Beschreibung As String, KBNummer As String, Titel As String, Link As String)
         Dim Registry_Pfad As String = "Software\Solvaren\BELSATEC.NET\"
-        Dim Registry_Pfad2 As RegistryKey
+        Dim Schlüssel As RegistryKey
         Dim Ziel As String
         Dim Dateiname2 As String
         Dim Phase2 As String
@@ -3624,8 +3577,8 @@ Public Module SelleTro
 
         'Ersatz für seq-Skript
         Try
-            Registry_Pfad2 = Registry.LocalMachine.OpenSubKey(Registry_Pfad)
-            Ziel = Registry_Pfad2.GetValue("Ziel")
+            Schlüssel = Registry.LocalMachine.OpenSubKey(Registry_Pfad)
+            Ziel = Schlüssel.GetValue("Ziel")
         Catch
         End Try
 
@@ -3633,12 +3586,12 @@ Public Module SelleTro
         'Dateiname liegt in einer Sequenz und muss pro Zeile ausgegeben werden
 
         Dim Textindatei_einlesen As StreamReader = New StreamReader(Path.Combine(System.Environment.GetEnvironmentVariable("temp"), "Sequenz.csv"))
-        Dim Dateiname_line As String()
+        Dim Dateinamen As String()
 
         ' Only the last line of Sequenz.csv survives this loop. An empty file leaves
-        ' Dateiname_line Nothing, and the For Each below throws.
+        ' Dateinamen Nothing, and the For Each below throws.
         Do While Not Textindatei_einlesen.EndOfStream
-            Dateiname_line = Split(Textindatei_einlesen.ReadLine(), ";")
+            Dateinamen = Split(Textindatei_einlesen.ReadLine(), ";")
         Loop
         Textindatei_einlesen.Close()
         Textindatei_einlesen.Dispose()
@@ -3649,7 +3602,7 @@ Public Module SelleTro
         Dim Textdatei_updates As StreamWriter = New StreamWriter(Path.Combine(Ziel, Dateiname2), False)
 
         ' The sequence file opened above overwrites any existing one. A Nothing Ziel throws there.
-        For Each Datei As String In Dateiname_line
+        For Each Datei As String In Dateinamen
 
             Zählvariable1 = Zählvariable1 + 1
 
@@ -3705,15 +3658,15 @@ Public Module SelleTro
 
         ComputerOS = Split(ComputerOS2, ";")
         Dim Produkt As String = ComputerOS(0)
-        Dim Arch As String = ComputerOS(1)
-        Dim KBNummer3 As String = ComputerOS(2)
-        Dim Architektur As String = ComputerOS(3)
+        Dim Kultur As String = ComputerOS(1)
+        Dim Version As String = ComputerOS(2)
+        Dim Sprachname As String = ComputerOS(3)
 
 
         Dim Updates_csv As StreamWriter = New StreamWriter(Path.Combine(Ziel, "Updates.csv"), True)
         ' The date is today's short date in the current culture. Columns follow the Updates.csv
         ' layout, with "seq" as parameter and folder.
-        Updates_csv.WriteLine(Dateiname2 & ";" & "seq" & ";" & "seq" & ";" & Arch & ";" & Phase2 & ";" & Beschreibung2 & ";" & KBNummer2 & ";" & Datum & ";" & Titel2 & ";" & Link2)
+        Updates_csv.WriteLine(Dateiname2 & ";" & "seq" & ";" & "seq" & ";" & Kultur & ";" & Phase2 & ";" & Beschreibung2 & ";" & KBNummer2 & ";" & Datum & ";" & Titel2 & ";" & Link2)
         Updates_csv.Flush()
         Updates_csv.Dispose()
         Updates_csv.Close()
@@ -3725,8 +3678,8 @@ Public Module SelleTro
         Excludedatei.Close()
 
         Try
-            Registry_Pfad2 = Registry.LocalMachine.OpenSubKey(Registry_Pfad)
-            Ziel = Registry_Pfad2.GetValue("Installationspfad")
+            Schlüssel = Registry.LocalMachine.OpenSubKey(Registry_Pfad)
+            Ziel = Schlüssel.GetValue("Installationspfad")
 
             Dim ExcludeKill As String
             ExcludeKill = Path.Combine(Ziel, "ExcludeKill.txt")
@@ -3786,16 +3739,15 @@ Public Module SelleTro
     ''' </summary>
     Public Function RegLesen(Schlüssel As String, Zeichenfolge As String)
 
-        Dim NodePath As String = Schlüssel
-        Dim Pfad As String
+        Dim Wert As String
         Try
             Dim key As RegistryKey
-            key = Registry.LocalMachine.OpenSubKey(NodePath)
-            Pfad = key.GetValue(Zeichenfolge)
+            key = Registry.LocalMachine.OpenSubKey(Schlüssel)
+            Wert = key.GetValue(Zeichenfolge)
         Catch ex As Exception
 
         End Try
-        Return Pfad
+        Return Wert
     End Function
 
     ''' <summary>
@@ -3805,16 +3757,12 @@ Public Module SelleTro
     ''' </summary>
     Public Sub AufgabenBeimSetup(Zielverzeichnis As String)
 
-        Dim Zielverzeichnis_Kurzanleitung As DirectoryInfo
+        Dim Startmenüordner As DirectoryInfo
         Dim Zielverzeichnis2 As String
         Dim Facebook2 As String
 
         Zielverzeichnis2 = Zielverzeichnis
         Facebook2 = "https://facebook.example/BELSATEC.NET"
-
-        Dim KurzanleitungEN As String
-
-        KurzanleitungEN = Zielverzeichnis2 + "\1031.pdf"
 
         Dim Portable As String = RegLesen("SOFTWARE\Solvaren\BELSATEC.NET\", "Portable")
         '-----------------------------------------------------------------------------
@@ -3822,8 +3770,8 @@ Public Module SelleTro
         '-----------------------------------------------------------------------------
 
         If Portable = "0" Then
-            Zielverzeichnis_Kurzanleitung = New DirectoryInfo(RegLesen("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders\", "Common Programs") & "\Get WSUS Content.NET")
-            Zielverzeichnis_Kurzanleitung.Create()
+            Startmenüordner = New DirectoryInfo(RegLesen("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders\", "Common Programs") & "\Get WSUS Content.NET")
+            Startmenüordner.Create()
         End If
 
         Dim Startmenue_Common As String = RegLesen("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders\", "Common Programs")
@@ -3862,7 +3810,7 @@ Public Module SelleTro
             ' Cuts off the last path part, so "D:\Tools\BELSATEC" gives "D:\Tools\". With a trailing
             ' backslash the last part is empty, and the shortcut lands inside the install folder.
             Namensabgleich = Split(Installation_Ordner, "\")
-            z = Val(Namensabgleich.GetUpperBound(0))
+            z = Namensabgleich.GetUpperBound(0)
             Laenge = Len(Namensabgleich(z))
             Namensabgleich = Nothing
 
@@ -3963,7 +3911,7 @@ Public Module SelleTro
             Dim Pfad As String
 
             Namensabgleich = Split(Installationsverzeichnis, "\")
-            z = Val(Namensabgleich.GetUpperBound(0))
+            z = Namensabgleich.GetUpperBound(0)
             Laenge = Len(Namensabgleich(z))
             Namensabgleich = Nothing
 
